@@ -15,6 +15,8 @@ Partial Public Class MainForm
     '* 処理概要  ：項目の初期化処理
     '*-----------------------------------------------------------------------------------------
     Private Sub FrmH2162MTF_Shown(sender As Object, e As EventArgs) Handles Me.Shown
+        ' Mono raises Shown even for a form that Load has closed (message 90).
+        If Me.IsDisposed Then Exit Sub
 
         '*-----------------------------------------------------------------------------------------
         '* プリント範囲の初期情報を設定
@@ -151,7 +153,9 @@ Partial Public Class MainForm
             '******************************************************
             .ShowDialog()
             ' ShowDialog is modal, so this form closes only after the print-range dialog has
-            ' been dismissed.
+            ' been dismissed. Mono's Windows Forms does not close a disabled form, so it is
+            ' enabled first.
+            Me.Enabled = True
             Me.Close()
 
         End With
@@ -303,7 +307,9 @@ Partial Public Class MainForm
                     End If
                 End With
                 sr.Close()
-                ' On failure the form closes and the field data is not built.
+                ' On failure the form closes and the field data is not built. Mono's Windows
+                ' Forms does not close a disabled form, so it is enabled first.
+                Me.Enabled = True
                 Me.Close()
                 Exit Sub
             End Try
@@ -359,6 +365,15 @@ Partial Public Class MainForm
         Dim sw As StreamWriter
         ' False overwrites any existing file rather than appending to it.
         sw = New StreamWriter(mstrXml画面定義_File, False, Shift_JIS)
+        serializer.Serialize(sw, mXml画面定義)
+        sw.Close()
+    End Sub
+
+    ''' <summary>
+    ''' 画面定義(XML)書込。F17 設定がプリンターを保存するときに使う。
+    ''' </summary>
+    Friend Sub subXml_画面定義_Write()
+        Dim sw As New StreamWriter(mstrXml画面定義_File, False, Shift_JIS)
         serializer.Serialize(sw, mXml画面定義)
         sw.Close()
     End Sub

@@ -378,6 +378,8 @@ Partial Public Class MainForm
 
         '画面定義(XML)読込
         Call subXml_画面定義_Read()
+        ' A definition file that could not be read has already closed the form (message 90).
+        If Me.IsDisposed Then Exit Sub
 
         'システム情報取得
         gobjSystm.subシステム_Clear_All()

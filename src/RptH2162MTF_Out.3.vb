@@ -10,27 +10,6 @@ Partial Public Class RptH2162MTF_Out
     ''' and three text boxes for KAI, TAI and KIN. Which rows appear depends on gintTaxFree and
     ''' gintTaxFreeVal2.
     ''' </summary>
-    Private Property lblMen_kin As GrapeCity.ActiveReports.SectionReportModel.Label
-    Private Property lblMen_Tai As GrapeCity.ActiveReports.SectionReportModel.Label
-    Private Property lblMen_Kai As GrapeCity.ActiveReports.SectionReportModel.Label
-    Private Property lblMenzei As GrapeCity.ActiveReports.SectionReportModel.Label
-    Private Property txtMen_Kai As GrapeCity.ActiveReports.SectionReportModel.TextBox
-    Private Property txtMEN_TAI As GrapeCity.ActiveReports.SectionReportModel.TextBox
-    Private Property txtMEN_KIN As GrapeCity.ActiveReports.SectionReportModel.TextBox
-    Private Property lblMen_kin_Tender1 As GrapeCity.ActiveReports.SectionReportModel.Label
-    Private Property lblMen_Tai_Tender1 As GrapeCity.ActiveReports.SectionReportModel.Label
-    Private Property lblMen_Kai_Tender1 As GrapeCity.ActiveReports.SectionReportModel.Label
-    Private Property lblMenzeiTender1 As GrapeCity.ActiveReports.SectionReportModel.Label
-    Private Property txtMen_Kai_Tender1 As GrapeCity.ActiveReports.SectionReportModel.TextBox
-    Private Property txtMEN_TAI_Tender1 As GrapeCity.ActiveReports.SectionReportModel.TextBox
-    Private Property txtMEN_KIN_Tender1 As GrapeCity.ActiveReports.SectionReportModel.TextBox
-    Private Property lblMen_kin_TenderX As GrapeCity.ActiveReports.SectionReportModel.Label
-    Private Property lblMen_Tai_TenderX As GrapeCity.ActiveReports.SectionReportModel.Label
-    Private Property lblMen_Kai_TenderX As GrapeCity.ActiveReports.SectionReportModel.Label
-    Private Property lblMenzeiTenderX As GrapeCity.ActiveReports.SectionReportModel.Label
-    Private Property txtMen_Kai_TenderX As GrapeCity.ActiveReports.SectionReportModel.TextBox
-    Private Property txtMEN_TAI_TenderX As GrapeCity.ActiveReports.SectionReportModel.TextBox
-    Private Property txtMEN_KIN_TenderX As GrapeCity.ActiveReports.SectionReportModel.TextBox
 
     ' 帳票データを初期化するイベント
     Private Sub RptH2162MTB_Out_DataInitialize(sender As Object, _
