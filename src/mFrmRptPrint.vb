@@ -48,7 +48,6 @@ Public Class mFrmRptPrint
     Private Sub mFrmRptPrint_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles Me.FormClosed
         ' gcntFP は次の出力でも使うので、このフォームと一緒に破棄されないよう外しておく
         Me.Controls.Remove(gcntFP)
-        mrptOut.Document.Dispose()
     End Sub
 
 End Class

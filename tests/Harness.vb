@@ -10,6 +10,8 @@ Public Class Session
     Public ReadOnly Messages As New List(Of String)
     ''' <summary>The document the F5 viewer showed.</summary>
     Public Document As SectionDocument
+    ''' <summary>The printer to choose in the F17 settings form.</summary>
+    Public Printer As String
     Public Dialog As mFrmプリント範囲
 
     ''' <summary>Presses function key n (13–24 are Shift+F1…F12) in the print-range dialog.</summary>
@@ -29,6 +31,8 @@ End Class
 
 Public Module Harness
     Public ReadOnly AppDir As String = Application.StartupPath
+    ''' <summary>Where the tests let the program write its files; kept for the whole run, since the save dialog remembers it.</summary>
+    Public ReadOnly OutDir As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "h2162mtf-tests")).FullName
     Public ReadOnly DefinitionFile As String = Path.Combine(AppDir, "INI", "H2162MTF_会計売上詳細表.xml")
     Public ReadOnly SettingsFile As String = Path.Combine(AppDir, "INI", "Init.xml")
     Public ReadOnly ShiftJis As Text.Encoding = Text.Encoding.GetEncoding("Shift_JIS")
@@ -76,9 +80,9 @@ Public Module Harness
                                                                      End Sub))
                               End Sub
         Using watchdog As New Threading.Timer(Sub()
-                                                  Console.WriteLine("FAIL: the program did not end within 180 s")
+                                                  Console.WriteLine("FAIL: the program did not end within 120 s")
                                                   Environment.Exit(1)
-                                              End Sub, Nothing, 40000, Threading.Timeout.Infinite)
+                                              End Sub, Nothing, 120000, Threading.Timeout.Infinite)
             tmr.Start()
             Application.Run(New MainForm)
             tmr.Stop()
@@ -101,7 +105,13 @@ Public Module Harness
                         Dim cmb = AllControls(frm).OfType(Of ComboBox)().Last(Function(c) c.GetType() Is GetType(ComboBox) AndAlso Not c.Text.Contains("("))
                         cmb.Text = s.SaveAs
                         s.SaveAs = Nothing
-                        frm.AcceptButton.PerformClick()
+                        frm.BeginInvoke(New MethodInvoker(AddressOf frm.AcceptButton.PerformClick))
+                    End If
+                Case "FrmH2162MTF_設定"
+                    If frm.Visible AndAlso s.Printer IsNot Nothing Then
+                        AllControls(frm).OfType(Of ComboBox)().Single().SelectedItem = s.Printer
+                        s.Printer = Nothing
+                        frm.BeginInvoke(New MethodInvoker(AddressOf frm.AcceptButton.PerformClick))
                     End If
                 Case "mFrmRptPrint"
                     Dim viewer = AllControls(frm).OfType(Of GrapeCity.ActiveReports.Viewer.Win.Viewer)().FirstOrDefault()

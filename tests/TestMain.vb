@@ -12,7 +12,7 @@ Public Class TestMain
         For Each typ In Assembly.GetExecutingAssembly().GetTypes().Where(Function(t) t.IsPublic AndAlso Not t.IsAbstract).OrderBy(Function(t) t.Name)
             For Each mi In typ.GetMethods().Where(Function(m) m.GetCustomAttributes(GetType(FactAttribute), True).Any()).OrderBy(Function(m) m.Name)
                 Dim strName = typ.Name & "." & mi.Name
-                If args.Length > 0 AndAlso Not strName.Contains(args(0)) Then Continue For
+                If args.Length > 0 AndAlso Not args.Any(Function(a) strName.Contains(a)) Then Continue For
                 Try
                     Dim obj = Activator.CreateInstance(typ)
                     Try

@@ -8,7 +8,6 @@ Imports GrapeCity.ActiveReports.SectionReportModel
 Namespace GrapeCity.ActiveReports.Document
 
     Public Class SectionDocument
-        Implements IDisposable
 
         Public ReadOnly Property Pages As New List(Of Page)
         Public ReadOnly Property Bookmarks As New List(Of BookmarkItem)
@@ -68,10 +67,6 @@ Namespace GrapeCity.ActiveReports.Document
             Return True
         End Function
 
-        Public Sub Dispose() Implements IDisposable.Dispose
-            Pages.Clear()
-            Bookmarks.Clear()
-        End Sub
     End Class
 
     Public Class BookmarkItem
