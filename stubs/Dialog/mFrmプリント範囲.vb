@@ -244,6 +244,8 @@ Namespace Frmプリント範囲
 
         ' Codes: a whole number within InitFrom..InitTo; dates: yyyy/MM/dd or yyyyMMdd; year-month:
         ' yyyy/MM or yyyyMM. A bad value sets mblnERR_On and shows the item's guide (Memo1).
+        Private ReadOnly mlstERR As New List(Of NnsTextBox.NnsTextBox)
+
         Private Sub sub入力チェック(ByVal txt As NnsTextBox.NnsTextBox)
             Dim i As Integer = CInt(txt.Tag)
             Dim strVal As String = txt.Text.Trim
@@ -259,13 +261,15 @@ Namespace Frmプリント範囲
                 Case Else
                     blnOK = Long.TryParse(strVal, lng) AndAlso lng >= gudt項目Data(i).mlngInitFrom AndAlso lng <= gudt項目Data(i).mlngInitTo
             End Select
+            ' The error stays on while any box still holds a bad value.
+            mlstERR.Remove(txt)
             If blnOK Then
-                If mblnERR_On Then CntFP.mcntFPstrMsg = ""
-                mblnERR_On = False
+                If mblnERR_On AndAlso mlstERR.Count = 0 Then CntFP.mcntFPstrMsg = ""
             Else
-                mblnERR_On = True
+                mlstERR.Add(txt)
                 CntFP.mcntFPstrMsg = Trim(gudt項目Data(i).mstrMemo1)
             End If
+            mblnERR_On = mlstERR.Count > 0
             CntFP.cntsubFP_Disp(5)
         End Sub
 #End Region
