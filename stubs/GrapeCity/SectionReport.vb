@@ -20,7 +20,6 @@ Namespace GrapeCity.ActiveReports
         Public Event ReportStart(sender As Object, e As EventArgs)
         Public Event DataInitialize(sender As Object, e As EventArgs)
         Public Event FetchData(sender As Object, e As FetchEventArgs)
-        Public Event ReportEnd(sender As Object, e As EventArgs)
 
         Public Class FetchEventArgs
             Inherits EventArgs
@@ -35,12 +34,8 @@ Namespace GrapeCity.ActiveReports
         Private ReadOnly m頁グループ As New List(Of Integer)   ' 頁ごとのグループ番号
         Private ReadOnly m頁番号箱 As New List(Of Tuple(Of PageText, SummaryRunning, Integer))
 
+        ''' <summary>帳票を組む</summary>
         Public Sub Run()
-            Run(False)
-        End Sub
-
-        ''' <summary>帳票を組む。keepLastPageOpen は受け付けるだけ（後から頁を継ぎ足すことはない）</summary>
-        Public Sub Run(keepLastPageOpen As Boolean)
             Document.Pages.Clear()
             Document.Bookmarks.Clear()
             m頁グループ.Clear()
@@ -94,8 +89,6 @@ Namespace GrapeCity.ActiveReports
                         箱.Item1.Text = Document.Pages.Count.ToString()
                 End Select
             Next
-
-            RaiseEvent ReportEnd(Me, EventArgs.Empty)
         End Sub
 
         ''' <summary>DataField を持つ全部品の Text に項目の値を入れる</summary>
