@@ -362,17 +362,14 @@ Partial Public Class MainForm
         mXml画面定義.Xml帳票ヘッダーD = "Dummy,中止(売上),中止(返品),取消(売上),取消(返品),ポイント,ポイント券,前残,ポイント加算,ポイント調整,ポイント還元,ポイント券利用,繰越残,,,,,,,,,,,,,,,,,,,,,,,,"
         ' Left empty so no printer name is set in the dialog header.
         mXml画面定義.Xmlプリンター = ""
-        Dim sw As StreamWriter
-        ' False overwrites any existing file rather than appending to it.
-        sw = New StreamWriter(mstrXml画面定義_File, False, Shift_JIS)
-        serializer.Serialize(sw, mXml画面定義)
-        sw.Close()
+        Call subXml_画面定義_Write()
     End Sub
 
     ''' <summary>
-    ''' 画面定義(XML)書込。F17 設定がプリンターを保存するときに使う。
+    ''' 画面定義(XML)書込。既定の定義と、F17 設定が選んだプリンターの保存に使う。
     ''' </summary>
     Friend Sub subXml_画面定義_Write()
+        ' False overwrites any existing file rather than appending to it.
         Dim sw As New StreamWriter(mstrXml画面定義_File, False, Shift_JIS)
         serializer.Serialize(sw, mXml画面定義)
         sw.Close()

@@ -9,38 +9,34 @@ Imports GrapeCity.ActiveReports.Viewer.Win
 Public Class mFrmRptPrint
     Inherits System.Windows.Forms.Form
 
-    Private mrptOut As RptH2162MTF_Out
-    Private mViewer As Viewer
-
     Public Sub New()
         Me.Text = gHeaderTitle
         Me.ClientSize = New System.Drawing.Size(1000, 760)
         Me.StartPosition = FormStartPosition.CenterScreen
-        Me.KeyPreview = True
         gcntFP.Dock = DockStyle.Bottom
         Me.Controls.Add(gcntFP)
     End Sub
 
     Private Sub mFrmRptPrint_Shown(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Shown
         Me.Refresh()
-        mrptOut = New RptH2162MTF_Out
-        mrptOut.Run()
+        Dim rptOut As New RptH2162MTF_Out
+        rptOut.Run()
 
         Select Case gintPrintType
             Case 1      '表示
-                mViewer = New Viewer With {.Dock = DockStyle.Fill}
-                Me.Controls.Add(mViewer)
-                mViewer.BringToFront()
-                mViewer.Document = mrptOut.Document
+                Dim objViewer As New Viewer With {.Dock = DockStyle.Fill}
+                Me.Controls.Add(objViewer)
+                objViewer.BringToFront()
+                objViewer.Document = rptOut.Document
             Case 2      '即印字
                 If Len(Trim(gstrPrinterNm)) > 0 Then
-                    mrptOut.Document.Printer.PrinterName = gstrPrinterNm
+                    rptOut.Document.Printer.PrinterName = gstrPrinterNm
                 End If
-                mrptOut.Document.Print(False, False, False)
+                rptOut.Document.Print(False, False, False)
                 Me.Close()
             Case 3      'ＰＤＦ
                 Dim objPdf As New PdfExport
-                objPdf.Export(mrptOut.Document, gobjCommDB.mstrCSV_Write_File_Name)
+                objPdf.Export(rptOut.Document, gobjCommDB.mstrCSV_Write_File_Name)
                 Me.Close()
         End Select
     End Sub
