@@ -84,12 +84,10 @@ Partial Public Class RptH2162MTF_Out
     ' A4 縦、１レコード（レジ・店舗・全店）＝１ページ。Detail は３列に区分を並べる。
     Private Sub InitializeComponent()
         Me.PageSettings.PaperKind = System.Drawing.Printing.PaperKind.A4
-        Me.PageSettings.Orientation = PageOrientation.Portrait
         Me.PageSettings.Margins.Left = 0.4F
         Me.PageSettings.Margins.Right = 0.4F
         Me.PageSettings.Margins.Top = 0.4F
         Me.PageSettings.Margins.Bottom = 0.4F
-        Me.PrintWidth = 7.4F
 
         PageHeader = New SectionReportModel.PageHeader With {.Name = "PageHeader", .Height = 1.2F}
         GroupHeader1 = New SectionReportModel.GroupHeader With {.Name = "GroupHeader1", .Height = 0.3F,

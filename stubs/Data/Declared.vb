@@ -39,7 +39,6 @@ End Namespace
 
 Namespace Frm集計合計
     Public Class mFrm集計合計
-        Public gcnnMate As OracleConnection
         Public Structure 基本項目
             Public mstr名称 As String
         End Structure

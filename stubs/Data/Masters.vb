@@ -4,10 +4,17 @@
 Imports Oracle.DataAccess.Client
 Imports clsCommDB
 
-Namespace clsSYSTM
-    Public Class mclsSYSTM
+Namespace clsCommDB
+    ''' <summary>What every master holds: the shared connection and the common DB object.</summary>
+    Public MustInherit Class mclsマスタ
         Public mcnnMate As OracleConnection
         Public mobjcommDB As mclsCommDB
+    End Class
+End Namespace
+
+Namespace clsSYSTM
+    Public Class mclsSYSTM
+        Inherits mclsマスタ
 
         Public Structure Data
             Public mintKAISYA As Integer
@@ -37,8 +44,7 @@ End Namespace
 
 Namespace clsTAXMF
     Public Class mclsTAXMF
-        Public mcnnMate As OracleConnection
-        Public mobjcommDB As mclsCommDB
+        Inherits mclsマスタ
 
         Public Structure Data
             Public mintKAISYA As Integer
@@ -64,8 +70,7 @@ End Namespace
 
 Namespace clsSNAME
     Public Class mclsSNAME
-        Public mcnnMate As OracleConnection
-        Public mobjcommDB As mclsCommDB
+        Inherits mclsマスタ
         Public mintKaisya As Integer
 
         Public Structure Data
@@ -103,8 +108,7 @@ End Namespace
 
 Namespace clsBUMON
     Public Class mclsBUMON
-        Public mcnnMate As OracleConnection
-        Public mobjcommDB As mclsCommDB
+        Inherits mclsマスタ
         Public mDBTable As DataTable
 
         ''' <summary>Fills mDBTable (with its own column types) from the rows of strSQL.</summary>
@@ -123,8 +127,7 @@ End Namespace
 
 Namespace clsREGMF
     Public Class mclsREGMF
-        Public mcnnMate As OracleConnection
-        Public mobjcommDB As mclsCommDB
+        Inherits mclsマスタ
         Public mintKaisya As Integer
 
         Public Structure Data
@@ -177,8 +180,7 @@ End Namespace
 
 Namespace clsEIGYO
     Public Class mclsEIGYO
-        Public mcnnMate As OracleConnection
-        Public mobjcommDB As mclsCommDB
+        Inherits mclsマスタ
         Public mintKAISYA As Integer
         Public mintTENPO As Integer
         Public mintYMD As Integer
@@ -199,55 +201,46 @@ End Namespace
 ' The masters the program only hands the connection to.
 Namespace clsTENPO
     Public Class mclsTENPO
-        Public mcnnMate As OracleConnection
-        Public mobjcommDB As mclsCommDB
+        Inherits mclsマスタ
     End Class
 End Namespace
 Namespace clsDBNRI
     Public Class mclsDBNRI
-        Public mcnnMate As OracleConnection
-        Public mobjcommDB As mclsCommDB
+        Inherits mclsマスタ
     End Class
 End Namespace
 Namespace clsBUNRI
     Public Class mclsBUNRI
-        Public mcnnMate As OracleConnection
-        Public mobjcommDB As mclsCommDB
+        Inherits mclsマスタ
     End Class
 End Namespace
 Namespace clsTANTO
     Public Class mclsTANTO
-        Public mcnnMate As OracleConnection
-        Public mobjcommDB As mclsCommDB
+        Inherits mclsマスタ
     End Class
 End Namespace
 Namespace clsSIIRE
     Public Class mclsSIIRE
-        Public mcnnMate As OracleConnection
-        Public mobjcommDB As mclsCommDB
+        Inherits mclsマスタ
     End Class
 End Namespace
 Namespace clsMAKER
     Public Class mclsMAKER
-        Public mcnnMate As OracleConnection
-        Public mobjcommDB As mclsCommDB
+        Inherits mclsマスタ
     End Class
 End Namespace
 Namespace clsSYOHN
     Public Class mclsSYOHN
-        Public mcnnMate As OracleConnection
-        Public mobjcommDB As mclsCommDB
+        Inherits mclsマスタ
     End Class
 End Namespace
 Namespace clsKMF
     Public Class mclsKMF
-        Public mcnnMate As OracleConnection
-        Public mobjcommDB As mclsCommDB
+        Inherits mclsマスタ
     End Class
 End Namespace
 Namespace clsCLASS
     Public Class mclsCLASS
-        Public mcnnMate As OracleConnection
-        Public mobjcommDB As mclsCommDB
+        Inherits mclsマスタ
     End Class
 End Namespace

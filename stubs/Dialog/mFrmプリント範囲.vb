@@ -4,6 +4,7 @@
 ' look-ups on the database connection.
 Imports System.Globalization
 Imports Oracle.DataAccess.Client
+Imports clsCommDB
 
 Namespace Frmプリント範囲
     Public Class mFrmプリント範囲
@@ -329,30 +330,19 @@ Namespace Frmプリント範囲
             Return CInt(Val(gobjCommDB.Xml初期設定.Xml会社))
         End Function
 
-        Private Function fncReader(ByVal strSQL As String, ParamArray objPrm() As Object) As OracleDataReader
-            Dim cmd As New OracleCommand With {.CommandText = strSQL, .Connection = mcnnMate}
-            For k As Integer = 0 To UBound(objPrm)
-                cmd.Parameters.Add(New OracleParameter("P" & k, objPrm(k)))
-            Next
-            Return cmd.ExecuteReader()
-        End Function
-
         ' The company's departments into gdtbBumon (FncBumonNm_Get finds names by code there).
         Private Sub sub部門_Load()
             gdtbBumon.Clear()
-            Using rdr = fncReader("SELECT CD, NM FROM BUMON WHERE KAISYA = :P0 ORDER BY CD", fnc会社())
-                While rdr.Read()
-                    gdtbBumon.Rows.Add(CInt(rdr("CD")), If(IsDBNull(rdr("NM")), "", CStr(rdr("NM"))))
-                End While
-            End Using
+            For Each row As DataRow In fncSQL_Table(mcnnMate, "SELECT CD, NM FROM BUMON WHERE KAISYA = :P0 ORDER BY CD", fnc会社()).Rows
+                gdtbBumon.Rows.Add(CInt(row("CD")), If(IsDBNull(row("NM")), "", CStr(row("NM"))))
+            Next
         End Sub
 
         ''' <summary>The store's name from TENPO, "" when unknown.</summary>
         Public Function fncTenpo_Nm_Get(ByVal cd As Object) As String
-            Using rdr = fncReader("SELECT NM FROM TENPO WHERE KAISYA = :P0 AND CD = :P1", fnc会社(), CLng(cd))
-                If rdr.Read() AndAlso Not IsDBNull(rdr("NM")) Then Return Trim(CStr(rdr("NM")))
-            End Using
-            Return ""
+            Dim tbl = fncSQL_Table(mcnnMate, "SELECT NM FROM TENPO WHERE KAISYA = :P0 AND CD = :P1", fnc会社(), CLng(cd))
+            If tbl.Rows.Count = 0 OrElse IsDBNull(tbl.Rows(0)("NM")) Then Return ""
+            Return Trim(CStr(tbl.Rows(0)("NM")))
         End Function
 #End Region
     End Class

@@ -33,30 +33,21 @@ Namespace GrapeCity.ActiveReports.Document
             If Pages.Count = 0 Then Return False
             Using pd As New PrintDocument
                 If Not String.IsNullOrEmpty(Printer.PrinterName) Then pd.PrinterSettings.PrinterName = Printer.PrinterName
-                If showPrintDialog Then
-                    Using dlg As New PrintDialog With {.Document = pd, .UseEXDialog = True}
-                        If dlg.ShowDialog() <> DialogResult.OK Then Return False
-                    End Using
-                End If
                 ' 頁と同じ大きさの用紙を選ぶ（百分の一インチで比べる）
                 Dim 先頭 = Pages(0)
-                Dim 短辺 = CInt(Math.Min(先頭.Width, 先頭.Height) * 100), 長辺 = CInt(Math.Max(先頭.Width, 先頭.Height) * 100)
                 For Each 用紙 As PaperSize In pd.PrinterSettings.PaperSizes
-                    If Math.Abs(用紙.Width - 短辺) <= 3 AndAlso Math.Abs(用紙.Height - 長辺) <= 3 Then
+                    If Math.Abs(用紙.Width - 先頭.Width * 100) <= 3 AndAlso Math.Abs(用紙.Height - 先頭.Height * 100) <= 3 Then
                         pd.DefaultPageSettings.PaperSize = 用紙
                         Exit For
                     End If
                 Next
-                ' Mono の印刷面は枠付きの文字と画素単位を正しく描かず、横向きも二頁目から崩れるので、
-                ' 頁を画像に描き、横長の頁は左へ回して縦向きの用紙に置く
-                pd.DefaultPageSettings.Landscape = False
+                ' Mono の印刷面は枠付きの文字と画素単位を正しく描かないので、頁を画像に描いて置く
                 Dim 番号 = 0
                 AddHandler pd.PrintPage,
                     Sub(sender As Object, e As PrintPageEventArgs)
                         Dim 頁 = Pages(番号)
                         e.Graphics.PageUnit = GraphicsUnit.Display
                         Using 画像 = 頁.画像(印刷解像度)
-                            If 頁.Width > 頁.Height Then 画像.RotateFlip(RotateFlipType.Rotate270FlipNone)
                             e.Graphics.DrawImage(画像, 0, 0, 画像.Width / 印刷解像度 * 100, 画像.Height / 印刷解像度 * 100)
                         End Using
                         番号 += 1

@@ -14,7 +14,6 @@ Namespace GrapeCity.ActiveReports
         Public ReadOnly Property Sections As New List(Of SectionReportModel.Section)
         Public ReadOnly Property Fields As New FieldCollection
         Public ReadOnly Property PageSettings As New PageSettings
-        Public Property PrintWidth As Single
         Public ReadOnly Property Document As New SectionDocument
 
         Public Event ReportStart(sender As Object, e As EventArgs)
@@ -200,15 +199,9 @@ End Namespace
 
 Namespace GrapeCity.ActiveReports.Document.Section
 
-    Public Enum PageOrientation
-        Portrait
-        Landscape
-    End Enum
-
     ''' <summary>用紙の設定（余白はインチ）</summary>
     Public Class PageSettings
         Public Property PaperKind As System.Drawing.Printing.PaperKind = System.Drawing.Printing.PaperKind.A4
-        Public Property Orientation As PageOrientation = PageOrientation.Portrait
         Public ReadOnly Property Margins As New Margins
 
         ''' <summary>向きを反映した用紙の幅と高さ（インチ）</summary>
@@ -221,7 +214,6 @@ Namespace GrapeCity.ActiveReports.Document.Section
                 Case System.Drawing.Printing.PaperKind.Letter : 大きさ = New SizeF(8.5F, 11.0F)
                 Case Else : 大きさ = New SizeF(8.27F, 11.69F)  ' A4
             End Select
-            If Orientation = PageOrientation.Landscape Then 大きさ = New SizeF(大きさ.Height, 大きさ.Width)
             Return 大きさ
         End Function
     End Class
