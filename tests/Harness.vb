@@ -47,9 +47,9 @@ Public Module Harness
 
     ''' <summary>The text of message n, as the program shows it.</summary>
     Public Function Msg(ByVal intCd As Integer) As String
-        Dim objCommDB As New clsCommDB.mclsCommDB
-        objCommDB.mcnnMate.ConnectionString = "User Id=h2162mtf;Password=h2162mtf;Data Source=localhost:5432/h2162mtf"
-        objCommDB.mcnnMate.Open()
+        Dim objCommDB As New clsCommDB.mclsCommDB With {.mstrPATH = AppDir}
+        objCommDB.pfc共通開始(Nothing)
+        objCommDB.pfcDBOpen()
         objCommDB.FncGET_MSG(intCd, intCd)
         objCommDB.mcnnMate.Close()
         Return objCommDB.mstrMsg_1
