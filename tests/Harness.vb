@@ -12,6 +12,8 @@ Public Class Session
     Public Document As SectionDocument
     ''' <summary>The printer to choose in the F17 settings form.</summary>
     Public Printer As String
+    ''' <summary>What to type into the next prompts (F13's operator code), in order; Nothing cancels one.</summary>
+    Public ReadOnly Answers As New Queue(Of String)
     Public Dialog As mFrmプリント範囲
 
     ''' <summary>Presses function key n (13–24 are Shift+F1…F12) in the print-range dialog.</summary>
@@ -112,6 +114,13 @@ Public Module Harness
                         AllControls(frm).OfType(Of ComboBox)().Single().SelectedItem = s.Printer
                         s.Printer = Nothing
                         frm.BeginInvoke(New MethodInvoker(AddressOf frm.AcceptButton.PerformClick))
+                    End If
+                Case "Form"
+                    If frm.Visible AndAlso s.Answers.Count > 0 Then
+                        Dim strAnswer = s.Answers.Dequeue()
+                        AllControls(frm).OfType(Of TextBox)().Single().Text = strAnswer
+                        Dim btn = If(strAnswer Is Nothing, frm.CancelButton, frm.AcceptButton)
+                        frm.BeginInvoke(New MethodInvoker(AddressOf btn.PerformClick))
                     End If
                 Case "mFrmRptPrint"
                     Dim viewer = AllControls(frm).OfType(Of GrapeCity.ActiveReports.Viewer.Win.Viewer)().FirstOrDefault()

@@ -1,7 +1,7 @@
 Imports System.Reflection
 Imports Frmプリント範囲
 
-''' <summary>The start (job 1), F1 (job 7) and the rules the start rests on.</summary>
+''' <summary>The start (job 1), F1 (job 7), F13 and F3 in the dialog, and the rules the start rests on.</summary>
 Public Class StartTests
     Public Sub New()
         Harness.Fresh()
@@ -44,6 +44,44 @@ Public Class StartTests
         Dim sess = Harness.Run(Sub(s) s.Press(1))
         Assert.Empty(Application.OpenForms.Cast(Of Form)())
         Assert.Equal("00007", XDocument.Load(SettingsFile).Descendants("Xml担当者").Single().Value)
+    End Sub
+
+    <Fact>
+    Public Sub F13_SetsTheOperatorForTheNextStart_ABadCodeShowsTheGuide()
+        Dim strBad As String = Nothing, strMsg As String = Nothing, strCancel As String = Nothing, strGood As String = Nothing
+        Dim sess As New Session
+        For Each strAnswer In {"abc", Nothing, "23"}
+            sess.Answers.Enqueue(strAnswer)
+        Next
+        Harness.Run(Sub(s)
+                        s.Press(13)
+                        strBad = Header(s.Dialog, 8)
+                        strMsg = s.Dialog.CntFP.mcntFPstrMsg
+                        s.Press(13)
+                        strCancel = Header(s.Dialog, 8)
+                        s.Press(13)
+                        strGood = Header(s.Dialog, 8)
+                    End Sub, sess)
+        Assert.Equal({"00001", "00001", "00023"}, {strBad, strCancel, strGood})
+        Assert.StartsWith("担当者を設定してください。", strMsg)
+        Assert.Equal("00023", XDocument.Load(SettingsFile).Descendants("Xml担当者").Single().Value)
+    End Sub
+
+    <Fact>
+    Public Sub F3_PutsTheBoxBackAndClearsItsError()
+        Dim strVal As String = Nothing, blnErr As Boolean = True, strMsg As String = Nothing, blnCancel As Boolean
+        Harness.Run(Sub(s)
+                        s.Type(s.Dialog.txt店舗From, "abc")
+                        s.Press(3)
+                        strVal = s.Dialog.txt店舗From.Text
+                        blnErr = s.Dialog.mblnERR_On
+                        strMsg = s.Dialog.CntFP.mcntFPstrMsg
+                        blnCancel = s.Dialog.mblnChk_Cancel
+                    End Sub)
+        Assert.Equal("0", strVal)
+        Assert.False(blnErr)
+        Assert.Equal("", strMsg)
+        Assert.True(blnCancel)
     End Sub
 
     <Fact>

@@ -1,7 +1,7 @@
 ' Stand-in for the maker's print-range dialog library (Frmプリント範囲): a form laid out in
 ' code from the definitions the program hands it (items, check box and radio button groups),
-' with the header panel, the function-key panel, input checks, and the store / department
-' look-ups on the database connection.
+' with the header panel, the function-key panel (F3 cancels an entry, F13 asks for the operator),
+' input checks, and the store / department look-ups on the database connection.
 Imports System.Globalization
 Imports Oracle.DataAccess.Client
 Imports clsCommDB
@@ -187,6 +187,7 @@ Namespace Frmプリント範囲
                 For Each txt In {txtF, txtT}
                     txt.Tag = i
                     AddHandler txt.KeyPress, Sub(s, ev) RaiseEvent Frmプリント範囲_TxtIn(CInt(s.Tag))
+                    AddHandler txt.Enter, Sub(s, ev) mstr入力前 = s.Text
                     AddHandler txt.Enter, Sub(s, ev) RaiseEvent Frmプリント範囲_Got(CInt(s.Tag))
                     AddHandler txt.TextChanged, Sub(s, ev) RaiseEvent Frmプリント範囲_Txtchg(CInt(s.Tag))
                     AddHandler txt.Leave, AddressOf txt_Leave
@@ -246,6 +247,7 @@ Namespace Frmプリント範囲
         ' Codes: a whole number within InitFrom..InitTo; dates: yyyy/MM/dd or yyyyMMdd; year-month:
         ' yyyy/MM or yyyyMM. A bad value sets mblnERR_On and shows the item's guide (Memo1).
         Private ReadOnly mlstERR As New List(Of NnsTextBox.NnsTextBox)
+        Private mstr入力前 As String                    '入力中の欄の、入った時の値 (F3 中止で戻す)
 
         Private Sub sub入力チェック(ByVal txt As NnsTextBox.NnsTextBox)
             Dim i As Integer = CInt(txt.Tag)
@@ -262,13 +264,17 @@ Namespace Frmプリント範囲
                 Case Else
                     blnOK = Long.TryParse(strVal, lng) AndAlso lng >= gudt項目Data(i).mlngInitFrom AndAlso lng <= gudt項目Data(i).mlngInitTo
             End Select
-            ' The error stays on while any box still holds a bad value.
+            subエラー設定(txt, blnOK)
+        End Sub
+
+        ' The error stays on while any box still holds a bad value.
+        Private Sub subエラー設定(ByVal txt As NnsTextBox.NnsTextBox, ByVal blnOK As Boolean)
             mlstERR.Remove(txt)
             If blnOK Then
                 If mblnERR_On AndAlso mlstERR.Count = 0 Then CntFP.mcntFPstrMsg = ""
             Else
                 mlstERR.Add(txt)
-                CntFP.mcntFPstrMsg = Trim(gudt項目Data(i).mstrMemo1)
+                CntFP.mcntFPstrMsg = Trim(gudt項目Data(CInt(txt.Tag)).mstrMemo1)
             End If
             mblnERR_On = mlstERR.Count > 0
             CntFP.cntsubFP_Disp(5)
@@ -317,11 +323,46 @@ Namespace Frmプリント範囲
             subFkey押下(intKey)
         End Sub
 
-        ' An enabled key raises Frmプリント範囲_Out, after checking the box being edited.
+        ' F3 中止 and F13 担当者 are the dialog's own; any other enabled key raises
+        ' Frmプリント範囲_Out, after checking the box being edited.
         Private Sub subFkey押下(ByVal intKey As Integer)
             If Not Fkey(intKey) Then Exit Sub
-            If TypeOf ActiveControl Is NnsTextBox.NnsTextBox Then sub入力チェック(ActiveControl)
-            RaiseEvent Frmプリント範囲_Out(intKey)
+            Dim txt = TryCast(ActiveControl, NnsTextBox.NnsTextBox)
+            Select Case intKey
+                Case 3
+                    If txt IsNot Nothing Then sub中止(txt)
+                Case 13
+                    sub担当者入力()
+                Case Else
+                    If txt IsNot Nothing Then sub入力チェック(txt)
+                    RaiseEvent Frmプリント範囲_Out(intKey)
+            End Select
+        End Sub
+
+        ' The box gets back the value it had when it was entered, its error clears, and the Lost
+        ' event that follows sees the cancel.
+        Private Sub sub中止(ByVal txt As NnsTextBox.NnsTextBox)
+            txt.Text = mstr入力前
+            subエラー設定(txt, True)
+            mblnChk_Cancel = True
+        End Sub
+
+        ' The operator code from a prompt built from item 11 (担当者): a whole number within its
+        ' range becomes glngIni担当者 and shows in the header; a bad one shows the item's guide.
+        Private Sub sub担当者入力()
+            With gudt項目Data(11)
+                Dim strVal As String = InputBox(Trim(.mstrMemo1), Trim(Replace(.mstrName, "*", "")), Format(glngIni担当者, "00000")).Trim
+                If strVal = "" Then Exit Sub
+                Dim lng As Long
+                If Long.TryParse(strVal, lng) AndAlso lng >= .mlngInitFrom AndAlso lng <= .mlngInitTo Then
+                    glngIni担当者 = lng
+                    CntHP.mcntHP_NAME(8) = Format(lng, "00000")
+                    CntHP.mcntHP_Disp()
+                Else
+                    CntFP.mcntFPstrMsg = Trim(.mstrMemo1)
+                    CntFP.cntsubFP_Disp(5)
+                End If
+            End With
         End Sub
 #End Region
 
