@@ -5,6 +5,7 @@ Imports GrapeCity.ActiveReports.Viewer.Win
 ''' 帳票出力フォーム。MainForm が gintPrintType を設定してから開く。
 ''' 新しい RptH2162MTF_Out を実行し（進捗は gcntFP）、1 はビューアで表示して閉じられるまで待ち、
 ''' 2 は gstrPrinterNm（空なら既定のプリンター）へ印刷、3 は gobjCommDB.mstrCSV_Write_File_Name へ PDF を書き出す。
+''' 2 と 3 は書き終えると閉じる。Close はメッセージとして送る（Shown の中で閉じると Mono のモーダルループが終わらない）。
 ''' </summary>
 Public Class mFrmRptPrint
     Inherits System.Windows.Forms.Form
@@ -33,11 +34,11 @@ Public Class mFrmRptPrint
                     rptOut.Document.Printer.PrinterName = gstrPrinterNm
                 End If
                 rptOut.Document.Print(False, False, False)
-                Me.Close()
+                Me.BeginInvoke(New MethodInvoker(AddressOf Me.Close))
             Case 3      'ＰＤＦ
                 Dim objPdf As New PdfExport
                 objPdf.Export(rptOut.Document, gobjCommDB.mstrCSV_Write_File_Name)
-                Me.Close()
+                Me.BeginInvoke(New MethodInvoker(AddressOf Me.Close))
         End Select
     End Sub
 
