@@ -262,10 +262,15 @@ Namespace Frmプリント範囲
                     blnOK = Date.TryParseExact(strVal, {"yyyy/MM/dd", "yyyyMMdd"}, CultureInfo.InvariantCulture, DateTimeStyles.None, dtm)
                     If blnOK Then txt.Text = dtm.ToString("yyyy/MM/dd", CultureInfo.InvariantCulture)
                 Case Else
-                    blnOK = Long.TryParse(strVal, lng) AndAlso lng >= gudt項目Data(i).mlngInitFrom AndAlso lng <= gudt項目Data(i).mlngInitTo
+                    blnOK = fnc範囲内(i, strVal, lng)
             End Select
             subエラー設定(txt, blnOK)
         End Sub
+
+        ' A whole number within item i's InitFrom..InitTo.
+        Private Function fnc範囲内(ByVal i As Integer, ByVal strVal As String, ByRef lng As Long) As Boolean
+            Return Long.TryParse(strVal, lng) AndAlso lng >= gudt項目Data(i).mlngInitFrom AndAlso lng <= gudt項目Data(i).mlngInitTo
+        End Function
 
         ' The error stays on while any box still holds a bad value.
         Private Sub subエラー設定(ByVal txt As NnsTextBox.NnsTextBox, ByVal blnOK As Boolean)
@@ -354,7 +359,7 @@ Namespace Frmプリント範囲
                 Dim strVal As String = InputBox(Trim(.mstrMemo1), Trim(Replace(.mstrName, "*", "")), Format(glngIni担当者, "00000")).Trim
                 If strVal = "" Then Exit Sub
                 Dim lng As Long
-                If Long.TryParse(strVal, lng) AndAlso lng >= .mlngInitFrom AndAlso lng <= .mlngInitTo Then
+                If fnc範囲内(11, strVal, lng) Then
                     glngIni担当者 = lng
                     CntHP.mcntHP_NAME(8) = Format(lng, "00000")
                     CntHP.mcntHP_Disp()
