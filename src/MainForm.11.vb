@@ -315,10 +315,10 @@ Partial Public Class MainForm
         strSQL = strSQL & "           INNER JOIN (" & vbCrLf
         strSQL = strSQL & "             SELECT MAX(S_DATE) AS S_DATE " & vbCrLf
         strSQL = strSQL & "             FROM KMF_POINT_HIST" & vbCrLf
-        strSQL = strSQL & "             WHERE KAISYA= 1 AND DELDATE=0 AND KUBN=2" & vbCrLf
+        strSQL = strSQL & "             WHERE KAISYA= " & gintIni会社 & " AND DELDATE=0 AND KUBN=2" & vbCrLf
         strSQL = strSQL & "                    AND  S_DATE <= " & glngSearchToS_date & vbCrLf
         strSQL = strSQL & "           ) B ON (A.S_DATE = B.S_DATE)" & vbCrLf
-        strSQL = strSQL & "           WHERE KAISYA= 1 AND DELDATE=0 AND KUBN=2" & vbCrLf
+        strSQL = strSQL & "           WHERE KAISYA= " & gintIni会社 & " AND DELDATE=0 AND KUBN=2" & vbCrLf
         If FncDATA_Get(strSQL, gdtbWorkPH) = True Then
             Call subdtbDataPH_To_dtbMain_Syori()
         Else
@@ -399,7 +399,7 @@ Partial Public Class MainForm
             dtbTable.Load(myReader, LoadOption.PreserveChanges)
 
         Catch ex As Exception
-            gobjCommDB.psbログ出力ERR("," & gstrPGMID, mstrSQL, Nothing)
+            gobjCommDB.psbログ出力ERR("," & gstrPGMID, strSQL, ex)
             fncRtn = False
         End Try
 

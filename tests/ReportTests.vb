@@ -100,4 +100,16 @@ Public Class ReportTests
         Assert.Contains("店舗合計", Texts(doc.Pages(2)))
         Assert.Superset(New HashSet(Of String) From {"中止(売上)", "取消(返品)", "免税取引回数", "消費税 8%", "消費税 10%"}, New HashSet(Of String)(strFirst))
     End Sub
+
+    <Fact>
+    Public Sub ValidPoints_AreThoseOfTheConfiguredCompany()
+        For Each strTable In {"SYSTM", "TENPO", "REGMF", "URTZT"}
+            Db.Exec("UPDATE " & strTable & " SET KAISYA = 2")
+        Next
+        SetSetting("Xml会社", "2")
+        Db.Exec("INSERT INTO SNAME (KAISYA, MAIN, SUB, NM, VALUE1, VALUE2) VALUES (2, 999, 6, '有効ポイント', 1, 0)")
+        Db.Exec("INSERT INTO KMF_POINT_HIST (KAISYA, S_DATE, KUBN, DELDATE, POINT_LOSE, POINT_VALID) VALUES (1, 20261214, 2, 0, 0, 5555), (2, 20261213, 2, 0, 0, 77)")
+        Dim sess = Harness.Run(Sub(s) Out(s, s.Dialog.rbn2_1, 5))
+        Assert.Contains("77", Texts(sess.Document.Pages.Last()))
+    End Sub
 End Class
