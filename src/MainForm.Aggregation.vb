@@ -17,19 +17,19 @@ Partial Public Class MainForm
     '///////////////////////////////// プリント実行処理 //////////////////////
     '
     Private Sub subプリント実行処理()
-        Dim strSql As String
+        Dim strSort As String
         Dim objDataView As DataView
         Dim objDataTable As DataTable
         Dim objDataRowView As DataRowView
         ' Success flag for the chain below. Each step runs only if every earlier step returned
         ' True, so one failed query skips all later steps.
-        Dim mblnRet As Boolean
+        Dim blnRet As Boolean
 
         ' Sort key for gdtbMain's DefaultView. gdtbMain must have TENPO and REGNO columns, and the
         ' printed rows come out by store and then by register.
-        strSql = "TENPO , REGNO "
+        strSort = "TENPO , REGNO "
 
-        mblnRet = True
+        blnRet = True
 
         With gFrmプリント範囲
 
@@ -199,46 +199,46 @@ Partial Public Class MainForm
             End Select
 
             '売上データ集計（データ取得）
-            If mblnRet = True Then
+            If blnRet = True Then
                 gFrmプリント範囲.CntFP.mcntFPintPbar(1) = 2
                 gFrmプリント範囲.CntFP.cntsubFP_Disp(6)
-                mblnRet = FncUriage_Data_Get()
+                blnRet = FncUriage_Data_Get()
             End If
             'タックスフリーデータ集計（データ取得）
-            If mblnRet = True Then
+            If blnRet = True Then
                 gFrmプリント範囲.CntFP.mcntFPintPbar(1) = 3
                 gFrmプリント範囲.CntFP.cntsubFP_Disp(6)
 
-                ' The tax-free step runs only when gintTaxFree is 1. Otherwise mblnRet stays True
+                ' The tax-free step runs only when gintTaxFree is 1. Otherwise blnRet stays True
                 ' and the chain continues.
                 If gintTaxFree = 1 Then
-                    mblnRet = FncTaxFree_Data_Get()
+                    blnRet = FncTaxFree_Data_Get()
                 End If
             End If
             '値引データ集計（データ取得）
-            If mblnRet = True Then
+            If blnRet = True Then
                 gFrmプリント範囲.CntFP.mcntFPintPbar(1) = 4
                 gFrmプリント範囲.CntFP.cntsubFP_Disp(6)
-                mblnRet = FncNebik_Data_Get()
-                If mblnRet = True Then
+                blnRet = FncNebik_Data_Get()
+                If blnRet = True Then
                     ' The total discount runs only after the per-type discount query succeeded.
-                    mblnRet = FncTotalNebik_Data_Get() '20100823
+                    blnRet = FncTotalNebik_Data_Get() '20100823
                 End If
             End If
             '予約データ集計（データ取得）
-            If mblnRet = True Then
+            If blnRet = True Then
                 gFrmプリント範囲.CntFP.mcntFPintPbar(1) = 5
                 gFrmプリント範囲.CntFP.cntsubFP_Disp(6)
                 If gintRbnFlag2 = 5 Then
                 End If
             End If
-            If mblnRet = True Then
+            If blnRet = True Then
                 gFrmプリント範囲.CntFP.mcntFPintPbar(1) = 5
                 gFrmプリント範囲.CntFP.cntsubFP_Disp(6)
-                mblnRet = FncBUMON_OUT_GET()
+                blnRet = FncBUMON_OUT_GET()
             End If
 
-            If mblnRet = True Then
+            If blnRet = True Then
                 'ソート処理
 
                 gFrmプリント範囲.CntFP.mcntFPintPbar(1) = 6
@@ -249,7 +249,7 @@ Partial Public Class MainForm
                 objDataView = gdtbMain.DefaultView
                 objDataTable = gdtbMain.Clone()
 
-                objDataView.Sort = strSql
+                objDataView.Sort = strSort
                 For Each objDataRowView In objDataView
                     'マスターのデータテーブルに追加
                     objDataTable.ImportRow(objDataRowView.Row)
@@ -270,7 +270,7 @@ Partial Public Class MainForm
             gFrmプリント範囲.CntFP.mcntFPintPbar(0) = 0
             gFrmプリント範囲.CntFP.cntsubFP_Disp(6)
 
-            If mblnRet = True Then
+            If blnRet = True Then
                 ' If the count is zero, show message 15, move focus to the first enabled entry
                 ' box, reset the progress bar and leave before the point steps.
                 mdecRec_Cnt = gdtbMain.Rows.Count
@@ -295,11 +295,11 @@ Partial Public Class MainForm
             End If
 
             ' The point steps run only when rows exist and all earlier steps succeeded.
-            If mblnRet = True Then '20110803
-                mblnRet = fncGetPoint_LOSE() '20110803
+            If blnRet = True Then '20110803
+                blnRet = fncGetPoint_LOSE() '20110803
             End If '20110803
-            If mblnRet = True Then '20110803
-                mblnRet = fncGetPoint_VALID() '20110803
+            If blnRet = True Then '20110803
+                blnRet = fncGetPoint_VALID() '20110803
             End If '20110803
 
 
@@ -315,9 +315,9 @@ Partial Public Class MainForm
         ' Builds one UNION ALL query into gdtbWorkU. Every branch must return the same columns in
         ' the same order, because UNION ALL matches columns by position.
         Dim strSql As String
-        Dim mblnRet As Boolean
+        Dim blnRet As Boolean
 
-        mblnRet = True
+        blnRet = True
         strSql = ""
 
         strSql = strSql & " SELECT  "
@@ -456,10 +456,10 @@ Partial Public Class MainForm
         If FncDATA_Get(strSql, gdtbWorkU) = True Then
             subdtbDataU_To_dtbMain_Syori()
         Else
-            mblnRet = False
+            blnRet = False
         End If
 
-        Return mblnRet
+        Return blnRet
     End Function
 
     ' //////////////////////////////////////////////////////////////////////////////////
@@ -468,9 +468,9 @@ Partial Public Class MainForm
     Private Function FncTaxFree_Data_Get() As Boolean
 
         Dim strSql As String
-        Dim mblnRet As Boolean
+        Dim blnRet As Boolean
 
-        mblnRet = True
+        blnRet = True
         strSql = ""
 
         ' TYPE 95 holds every live DKUBN 82 row. TYPE 96 holds only rows whose slip (the same
@@ -557,10 +557,10 @@ Partial Public Class MainForm
         If FncDATA_Get(strSql, gdtbWorkT) = True Then
             subdtbDataT_To_dtbMain_Syori()
         Else
-            mblnRet = False
+            blnRet = False
         End If
 
-        Return mblnRet
+        Return blnRet
     End Function
 
     ' //////////////////////////////////////////////////////////////////////////////////
@@ -571,9 +571,9 @@ Partial Public Class MainForm
         ' Builds one row per store, register and NKUBN from live URTZM lines, with NKUBN from 1 to
         ' 5, MKUBN 0 or 1, and KUBN below 90.
         Dim strSql As String
-        Dim mblnRet As Boolean
+        Dim blnRet As Boolean
 
-        mblnRet = True
+        blnRet = True
         strSql = ""
         strSql = strSql & " SELECT "
         strSql = strSql & "       NVL(A.TENPO,0) AS GTENPO  "
@@ -599,11 +599,11 @@ Partial Public Class MainForm
         If FncDATA_Get(strSql, gdtbWorkN) = True Then
             subdtbDataN_To_dtbMain_Syori()
         Else
-            mblnRet = False
+            blnRet = False
         End If
 
 
-        Return mblnRet
+        Return blnRet
     End Function
 
 

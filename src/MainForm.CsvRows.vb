@@ -11,33 +11,32 @@ Partial Public Class MainForm
 
         Dim intCount As Integer
 
-        ' Despite its name, intNyukaSum counts processed rows and drives the progress position;
-        ' the deposit total is datNyukaSum.
-        Dim intNyukaSum As Integer
-        Dim datNyukaSum As Decimal
-        Dim datSyukkaSum As Decimal
+        ' intRowNo counts processed rows and drives the progress position.
+        Dim intRowNo As Integer
+        Dim decNyukinSum As Decimal
+        Dim decSyukkinSum As Decimal
 
         Dim strWk As String
-        Dim sngTAX As Decimal
+        Dim decVAT_URI_SUM As Decimal
 
         '初期設定
         intCount = gdtbMain.Columns.Count
-        intNyukaSum = 0
-        datNyukaSum = 0.0
-        datSyukkaSum = 0.0
+        intRowNo = 0
+        decNyukinSum = 0.0
+        decSyukkinSum = 0.0
 
         '全件表示
         gFrmプリント範囲.CntFP.mcntFPintPbar(0) = gdtbMain.Rows.Count
         ' The progress maximum is the row count, and the position starts at 0.
-        gFrmプリント範囲.CntFP.mcntFPintPbar(1) = intNyukaSum
+        gFrmプリント範囲.CntFP.mcntFPintPbar(1) = intRowNo
 
         ' Result starts True, so with no rows in gdtbMain nothing is written and True is returned.
         fncCSV_Write_Item = True
         For Each dataRow As DataRow In gdtbMain.Rows
             ' Incremented before the line is built, so the position shows the row in progress and
             ' equals the maximum at the last row.
-            intNyukaSum = intNyukaSum + 1
-            gFrmプリント範囲.CntFP.mcntFPintPbar(1) = intNyukaSum
+            intRowNo = intRowNo + 1
+            gFrmプリント範囲.CntFP.mcntFPintPbar(1) = intRowNo
             gFrmプリント範囲.CntFP.cntsubFP_Disp(6)
 
             ' One CSV line per row of gdtbMain. Every field, including the last, is followed by a
@@ -197,16 +196,16 @@ Partial Public Class MainForm
             ' CDec on a DBNull column throws InvalidCastException, so all ten deposit and
             ' withdrawal amounts must be non-null. These two sums feed both their own fields and
             ' the balance.
-            datNyukaSum = CDec(dataRow("NYK_1_KIN")) + CDec(dataRow("NYK_2_KIN")) + CDec(dataRow("NYK_3_KIN")) + CDec(dataRow("NYK_4_KIN")) + CDec(dataRow("NYK_5_KIN")) + CDec(dataRow("NYK_6_KIN")) + CDec(dataRow("NYK_7_KIN")) + CDec(dataRow("NYK_8_KIN")) + CDec(dataRow("NYK_9_KIN")) + CDec(dataRow("NYK_10_KIN"))
-            datSyukkaSum = CDec(dataRow("SYK_1_KIN")) + CDec(dataRow("SYK_2_KIN")) + CDec(dataRow("SYK_3_KIN")) + CDec(dataRow("SYK_4_KIN")) + CDec(dataRow("SYK_5_KIN")) + CDec(dataRow("SYK_6_KIN")) + CDec(dataRow("SYK_7_KIN")) + CDec(dataRow("SYK_8_KIN")) + CDec(dataRow("SYK_9_KIN")) + CDec(dataRow("SYK_10_KIN"))
+            decNyukinSum = CDec(dataRow("NYK_1_KIN")) + CDec(dataRow("NYK_2_KIN")) + CDec(dataRow("NYK_3_KIN")) + CDec(dataRow("NYK_4_KIN")) + CDec(dataRow("NYK_5_KIN")) + CDec(dataRow("NYK_6_KIN")) + CDec(dataRow("NYK_7_KIN")) + CDec(dataRow("NYK_8_KIN")) + CDec(dataRow("NYK_9_KIN")) + CDec(dataRow("NYK_10_KIN"))
+            decSyukkinSum = CDec(dataRow("SYK_1_KIN")) + CDec(dataRow("SYK_2_KIN")) + CDec(dataRow("SYK_3_KIN")) + CDec(dataRow("SYK_4_KIN")) + CDec(dataRow("SYK_5_KIN")) + CDec(dataRow("SYK_6_KIN")) + CDec(dataRow("SYK_7_KIN")) + CDec(dataRow("SYK_8_KIN")) + CDec(dataRow("SYK_9_KIN")) + CDec(dataRow("SYK_10_KIN"))
 
             ' Format "0" rounds to a whole number, so 1234.6 is written as 1235, while the same
             ' TEN_1_KIN written earlier by ToString keeps its decimals.
             strWk = strWk & Format(dataRow("TEN_1_KIN"), "0") & ","
             ' 入金
-            strWk = strWk & Format(datNyukaSum, "0") & ","
+            strWk = strWk & Format(decNyukinSum, "0") & ","
             ' 出金
-            strWk = strWk & Format(datSyukkaSum, "0") & ","
+            strWk = strWk & Format(decSyukkinSum, "0") & ","
             strWk = strWk & Format(dataRow("ZAI_30_KIN"), "0") & ","
             ' The balance below adds ZAI_J_KIN, TEN_1_KIN, both sums, ZAI_30_KIN and MAEUKE_KIN,
             ' so withdrawals lower it only when stored negative. Example: 50000, 80000, 2000,
@@ -216,8 +215,8 @@ Partial Public Class MainForm
             '残高
             strWk = strWk & Format(CDec(dataRow("ZAI_J_KIN")) +
                                    CDec(dataRow("TEN_1_KIN")) +
-                                   datNyukaSum +
-                                   datSyukkaSum +
+                                   decNyukinSum +
+                                   decSyukkinSum +
                                    CDec(dataRow("ZAI_30_KIN")) +
                                    CDec(dataRow("MAEUKE_KIN")), "0") & ","
 
@@ -299,11 +298,11 @@ Partial Public Class MainForm
             strWk = strWk & dataRow("VAT_N_TAXABLE_URIS").ToString & ","
 
             '---消費税   合計(課税売上 + 非課税売上)★
-            sngTAX = 0
-            ' Despite its name, sngTAX is Decimal and holds taxable plus non-taxable sales. It is
+            decVAT_URI_SUM = 0
+            ' decVAT_URI_SUM holds taxable plus non-taxable sales. It is
             ' reused below as the numerator of both per-customer averages.
-            sngTAX = CDec(dataRow("VAT_T_TAXABLE_URI")) + CDec(dataRow("VAT_N_TAXABLE_URI"))
-            strWk = strWk & sngTAX.ToString & ","
+            decVAT_URI_SUM = CDec(dataRow("VAT_T_TAXABLE_URI")) + CDec(dataRow("VAT_N_TAXABLE_URI"))
+            strWk = strWk & decVAT_URI_SUM.ToString & ","
 
             ''▲▲▲2017/05/29　Ver30.0.0.0・Ver31.0.0.0
 
@@ -312,21 +311,21 @@ Partial Public Class MainForm
             strWk = strWk & dataRow("PDC_KYAKU").ToString & ","
             ' The zero test avoids a DivideByZeroException, and Fix truncates toward zero, so
             ' 10000 over 3 customers gives 3333. Or does not short-circuit, so PDC_KYAKU is
-            ' converted even when sngTAX is 0. This first average divides by PDC_KYAKU, though
+            ' converted even when decVAT_URI_SUM is 0. This first average divides by PDC_KYAKU, though
             ' PDC_KOSU was written first.
-            If (sngTAX = 0 Or CDec(dataRow("PDC_KYAKU")) = 0) Then
+            If (decVAT_URI_SUM = 0 Or CDec(dataRow("PDC_KYAKU")) = 0) Then
                 strWk = strWk & "0,"
             Else
                 '客単価
-                strWk = strWk & Fix(sngTAX / CDec(dataRow("PDC_KYAKU"))).ToString & ","
+                strWk = strWk & Fix(decVAT_URI_SUM / CDec(dataRow("PDC_KYAKU"))).ToString & ","
             End If
 
             ' Divides by PDC_KOSU, with the same zero rule and truncation as the average above.
-            If (sngTAX = 0 Or CDec(dataRow("PDC_KOSU")) = 0) Then
+            If (decVAT_URI_SUM = 0 Or CDec(dataRow("PDC_KOSU")) = 0) Then
                 strWk = strWk & "0,"
             Else
                 '買上客単価
-                strWk = strWk & Fix(sngTAX / CDec(dataRow("PDC_KOSU"))).ToString & ","
+                strWk = strWk & Fix(decVAT_URI_SUM / CDec(dataRow("PDC_KOSU"))).ToString & ","
             End If
 
             '---ポイントカード

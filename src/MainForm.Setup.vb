@@ -222,7 +222,7 @@ Partial Public Class MainForm
     Private Function fnc名称取得(ByVal intMain As Integer, ByVal intSub As Integer) As String
         Dim aryObj(1) As Object
         Dim drDataRow As DataRow
-        Dim CntChk As String = ""
+        Dim strNm As String = ""
 
         aryObj(0) = intMain
         aryObj(1) = intSub
@@ -234,14 +234,14 @@ Partial Public Class MainForm
         If drDataRow Is Nothing Then
             With gobjCommDB
                 If .FncGET_MSG(87, 87) = True Then
-                    CntChk = .mstrMsg_1
+                    strNm = .mstrMsg_1
                 End If
             End With
         Else
-            CntChk = drDataRow("NM")
+            strNm = drDataRow("NM")
         End If
 
-        Return CntChk
+        Return strNm
 
     End Function
 #Region "プロパティ"

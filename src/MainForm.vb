@@ -228,7 +228,7 @@ Partial Public Class MainForm
         gintIni端末 = CType(gobjCommDB.Xml初期設定.Xml端末, Integer)
         gstrIni端末名称 = gobjCommDB.Xml初期設定.Xml端末名称
         glngIni担当者 = CType(gobjCommDB.Xml初期設定.Xml担当者, Long)
-        gintInt複数起動 = CType(gobjCommDB.Xml初期設定.Xml複数起動, Integer)
+        gintIni複数起動 = CType(gobjCommDB.Xml初期設定.Xml複数起動, Integer)
         gstrIniオラクル = gobjCommDB.Xml初期設定.Xmlオラクル
         gstrIniCSV_READ_PATH = gobjCommDB.Xml初期設定.XmlCSV_READ_PATH
         gstrIniCSV_READ_PATHLast = gobjCommDB.Xml初期設定.XmlCSV_READ_PATHLast

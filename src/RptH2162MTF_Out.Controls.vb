@@ -101,7 +101,7 @@ Partial Public Class RptH2162MTF_Out
     ''' added or removed afterwards are not seen: with 3 rows loaded at creation, the report
     ''' keeps 3 however the table changes later.
     ''' </summary>
-    Private mintDitailMax As Integer = ModH2162MTF_Main.gdtbMain.Rows.Count
+    Private mintDetailMax As Integer = ModH2162MTF_Main.gdtbMain.Rows.Count
 
 #Region "定義"
     Private WithEvents TextBox157 As GrapeCity.ActiveReports.SectionReportModel.TextBox

@@ -12,7 +12,7 @@ Partial Public Class RptH2162MTF_Out
     ''' </summary>
 
     ' 帳票データを初期化するイベント
-    Private Sub RptH2162MTB_Out_DataInitialize(sender As Object, _
+    Private Sub RptH2162MTF_Out_DataInitialize(sender As Object, _
             e As EventArgs) Handles Me.DataInitialize
 
         ' In total-page mode the page number and its label are hidden and Label6 is moved to Left
@@ -454,7 +454,7 @@ Partial Public Class RptH2162MTF_Out
         Fields("DATE").Value = Format(Now, "印字日時 : yyyy年MM月dd日 HH:mm:ss")
 
         '進捗バー項目設定
-        gcntFP.mcntFPintPbar(0) = mintDitailMax
+        gcntFP.mcntFPintPbar(0) = mintDetailMax
     End Sub
 
 End Class

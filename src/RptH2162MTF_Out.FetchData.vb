@@ -7,7 +7,7 @@ Partial Public Class RptH2162MTF_Out
     Inherits GrapeCity.ActiveReports.SectionReport
 
     '2019/09/02 ADD 標準版修正（伝票区分5追加） -------------------- START -----------
-    Private Sub RptH2162MTB_Out2_FetchData(ByVal sender As Object, ByVal eArgs As FetchEventArgs) Handles Me.FetchData
+    Private Sub RptH2162MTF_Out_FetchData(ByVal sender As Object, ByVal eArgs As FetchEventArgs) Handles Me.FetchData
         Dim Col_Start As Integer
         Dim intRow As Integer
 
@@ -15,10 +15,10 @@ Partial Public Class RptH2162MTF_Out
 
         intRow = 0
 
-        ' Called once per detail record. mintI indexes gdtbMain rows 0 to mintDitailMax - 1, and
-        ' once it passes the last index EOF ends the report. With mintDitailMax at 0 the first
+        ' Called once per detail record. mintI indexes gdtbMain rows 0 to mintDetailMax - 1, and
+        ' once it passes the last index EOF ends the report. With mintDetailMax at 0 the first
         ' call prints no detail.
-        If mintI > mintDitailMax - 1 Then             'データの最後なら終了
+        If mintI > mintDetailMax - 1 Then             'データの最後なら終了
             eArgs.EOF = True
             Exit Sub
         End If
@@ -108,10 +108,10 @@ Partial Public Class RptH2162MTF_Out
         ' visibility carries over to the following rows.
         lblH_TENPO_CD.Visible = True
 
-        Dim gl_EOS As Decimal
-        Dim gl_EOS1 As Decimal
-        Dim gl_EOS2 As Decimal
-        Dim gl_EOS3 As Decimal
+        Dim decSUM_KAI As Decimal
+        Dim decSUM_KIN As Decimal
+        Dim decSYK_SUM_KAI As Decimal
+        Dim decSYK_SUM_KIN As Decimal
         ' Store code 99999 marks the all-stores total row. It has no register name, and it is the
         ' only kind of row where the point holding controls can be shown.
         If CInt(mRow_Main("TENPO")) = 99999 Then
@@ -286,19 +286,19 @@ Partial Public Class RptH2162MTF_Out
         Me.Fields("URI_SNEBIK_S_KIN").Value =
         Format(mRow_Main.Item("URI_SNEBIK_S_KIN"), "###,###,##0")           '値引き特９金額
 
-        gl_EOS = 0
-        gl_EOS1 = 0
+        decSUM_KAI = 0
+        decSUM_KIN = 0
 
         ' CDec throws on DBNull, so every column summed here must hold a value. The same holds for
         ' every column passed to CDec in this method.
-        gl_EOS = CDec(mRow_Main.Item("URI_NEBIK_1_KAI")) + CDec(mRow_Main.Item("URI_NEBIK_2_KAI")) +
+        decSUM_KAI = CDec(mRow_Main.Item("URI_NEBIK_1_KAI")) + CDec(mRow_Main.Item("URI_NEBIK_2_KAI")) +
                  CDec(mRow_Main.Item("URI_NEBIK_3_KAI")) + CDec(mRow_Main.Item("URI_NEBIK_4_KAI")) +
                  CDec(mRow_Main.Item("URI_NEBIK_S_KAI")) +
                  CDec(mRow_Main.Item("URI_SNEBIK_1_KAI")) + CDec(mRow_Main.Item("URI_SNEBIK_2_KAI")) +
                  CDec(mRow_Main.Item("URI_SNEBIK_3_KAI")) + CDec(mRow_Main.Item("URI_SNEBIK_4_KAI")) +
                  CDec(mRow_Main.Item("URI_SNEBIK_S_KAI"))
 
-        gl_EOS1 = CDec(mRow_Main.Item("URI_NEBIK_1_KIN")) + CDec(mRow_Main.Item("URI_NEBIK_2_KIN")) +
+        decSUM_KIN = CDec(mRow_Main.Item("URI_NEBIK_1_KIN")) + CDec(mRow_Main.Item("URI_NEBIK_2_KIN")) +
                  CDec(mRow_Main.Item("URI_NEBIK_3_KIN")) + CDec(mRow_Main.Item("URI_NEBIK_4_KIN")) +
                  CDec(mRow_Main.Item("URI_NEBIK_S_KIN")) +
                  CDec(mRow_Main.Item("URI_SNEBIK_1_KIN")) + CDec(mRow_Main.Item("URI_SNEBIK_2_KIN")) +
@@ -308,8 +308,8 @@ Partial Public Class RptH2162MTF_Out
 
         ' Counts use "###,##0" and amounts "###,###,##0". Both print 0 for zero and group
         ' thousands, e.g. 1234567 prints 1,234,567.
-        Me.Fields("URI_NEBIK_SUM_KAI").Value = Format(gl_EOS, "###,##0")            '値引き合計客数
-        Me.Fields("URI_NEBIK_SUM_KIN").Value = Format(gl_EOS1, "###,###,##0")      '値引き済計金額
+        Me.Fields("URI_NEBIK_SUM_KAI").Value = Format(decSUM_KAI, "###,##0")            '値引き合計客数
+        Me.Fields("URI_NEBIK_SUM_KIN").Value = Format(decSUM_KIN, "###,###,##0")      '値引き済計金額
 
         ' Net sales adds the return amount, so returns reduce it only when stored as negative:
         ' 100,000 + (-5,000) prints 95,000.
@@ -336,10 +336,10 @@ Partial Public Class RptH2162MTF_Out
         Format(mRow_Main.Item("VAT_T_TAXABLE_URIS_2"), "###,###,##0")
 
         ' Sales excluding tax: 110,000 + (-10,000) - 9,090 VAT gives 90,910.
-        Dim gl_ULI As Decimal = 0
-        gl_ULI = (CDec(mRow_Main.Item("URI_TOTAL_URI_KIN")) + CDec(mRow_Main.Item("URI_HENPIN_KIN"))) - CDec(mRow_Main.Item("URI_VAT_KIN"))
+        Dim decURI_SUM_KIN As Decimal = 0
+        decURI_SUM_KIN = (CDec(mRow_Main.Item("URI_TOTAL_URI_KIN")) + CDec(mRow_Main.Item("URI_HENPIN_KIN"))) - CDec(mRow_Main.Item("URI_VAT_KIN"))
 
-        Me.Fields("URI_SUM_KIN").Value = Format(gl_ULI, "###,###,##0")              '売上計金額
+        Me.Fields("URI_SUM_KIN").Value = Format(decURI_SUM_KIN, "###,###,##0")              '売上計金額
 
         ' Unlike most fields, this one gets an unformatted Decimal, so any number format must come
         ' from the bound control. It also subtracts BOUT_9999_A: 110,000 + (-10,000) - 2,000 -
@@ -434,12 +434,12 @@ Partial Public Class RptH2162MTF_Out
         Me.Fields("TEN_20_KIN").Value =
         Format(mRow_Main.Item("TEN_20_KIN"), "###,###,##0")          '店内２０金額
 
-        gl_EOS = 0
-        gl_EOS1 = 0
+        decSUM_KAI = 0
+        decSUM_KIN = 0
 
         ' Sums all 20 tender slots, including the tenders beyond the 10 that can be chosen for
         ' point use.
-        gl_EOS = CDec(mRow_Main.Item("TEN_1_KAI")) + CDec(mRow_Main.Item("TEN_2_KAI")) +
+        decSUM_KAI = CDec(mRow_Main.Item("TEN_1_KAI")) + CDec(mRow_Main.Item("TEN_2_KAI")) +
                  CDec(mRow_Main.Item("TEN_3_KAI")) + CDec(mRow_Main.Item("TEN_4_KAI")) +
                  CDec(mRow_Main.Item("TEN_5_KAI")) + CDec(mRow_Main.Item("TEN_6_KAI")) +
                  CDec(mRow_Main.Item("TEN_7_KAI")) + CDec(mRow_Main.Item("TEN_8_KAI")) +
@@ -450,7 +450,7 @@ Partial Public Class RptH2162MTF_Out
                  CDec(mRow_Main.Item("TEN_17_KAI")) + CDec(mRow_Main.Item("TEN_18_KAI")) +
                  CDec(mRow_Main.Item("TEN_19_KAI")) + CDec(mRow_Main.Item("TEN_20_KAI"))
 
-        gl_EOS1 = CDec(mRow_Main.Item("TEN_1_KIN")) + CDec(mRow_Main.Item("TEN_2_KIN")) +
+        decSUM_KIN = CDec(mRow_Main.Item("TEN_1_KIN")) + CDec(mRow_Main.Item("TEN_2_KIN")) +
                   CDec(mRow_Main.Item("TEN_3_KIN")) + CDec(mRow_Main.Item("TEN_4_KIN")) +
                   CDec(mRow_Main.Item("TEN_5_KIN")) + CDec(mRow_Main.Item("TEN_6_KIN")) +
                   CDec(mRow_Main.Item("TEN_7_KIN")) + CDec(mRow_Main.Item("TEN_8_KIN")) +
@@ -461,8 +461,8 @@ Partial Public Class RptH2162MTF_Out
                   CDec(mRow_Main.Item("TEN_17_KIN")) + CDec(mRow_Main.Item("TEN_18_KIN")) +
                   CDec(mRow_Main.Item("TEN_19_KIN")) + CDec(mRow_Main.Item("TEN_20_KIN"))
 
-        Me.Fields("TEN_SUM_KAI").Value = Format(gl_EOS, "###,##0")            '店内支払計客数
-        Me.Fields("TEN_SUM_KIN").Value = Format(gl_EOS1, "###,###,##0")      '店内支払計金額
+        Me.Fields("TEN_SUM_KAI").Value = Format(decSUM_KAI, "###,##0")            '店内支払計客数
+        Me.Fields("TEN_SUM_KIN").Value = Format(decSUM_KIN, "###,###,##0")      '店内支払計金額
 
         Me.Fields("ZAI_S_KAI").Value =
         Format(mRow_Main.Item("ZAI_S_KAI"), "###,###,##0")  '差異金額
@@ -523,26 +523,26 @@ Partial Public Class RptH2162MTF_Out
         Me.Fields("NYK_10_KIN").Value =
         Format(mRow_Main.Item("NYK_10_KIN"), "###,###,##0")  '入金１０金額  
 
-        gl_EOS = 0     '入金計客数
-        gl_EOS1 = 0    '入金計金額  
+        decSUM_KAI = 0     '入金計客数
+        decSUM_KIN = 0    '入金計金額  
 
-        ' gl_EOS1 keeps this deposit amount total until the cash total below, so nothing in
+        ' decSUM_KIN keeps this deposit amount total until the cash total below, so nothing in
         ' between may overwrite it.
-        gl_EOS = CDec(mRow_Main.Item("NYK_1_KAI")) + CDec(mRow_Main.Item("NYK_2_KAI")) +
+        decSUM_KAI = CDec(mRow_Main.Item("NYK_1_KAI")) + CDec(mRow_Main.Item("NYK_2_KAI")) +
                  CDec(mRow_Main.Item("NYK_3_KAI")) + CDec(mRow_Main.Item("NYK_4_KAI")) +
                  CDec(mRow_Main.Item("NYK_5_KAI")) + CDec(mRow_Main.Item("NYK_6_KAI")) +
                  CDec(mRow_Main.Item("NYK_7_KAI")) + CDec(mRow_Main.Item("NYK_8_KAI")) +
                  CDec(mRow_Main.Item("NYK_9_KAI")) + CDec(mRow_Main.Item("NYK_10_KAI"))
 
-        gl_EOS1 = CDec(mRow_Main.Item("NYK_1_KIN")) + CDec(mRow_Main.Item("NYK_2_KIN")) +
+        decSUM_KIN = CDec(mRow_Main.Item("NYK_1_KIN")) + CDec(mRow_Main.Item("NYK_2_KIN")) +
                   CDec(mRow_Main.Item("NYK_3_KIN")) + CDec(mRow_Main.Item("NYK_4_KIN")) +
                   CDec(mRow_Main.Item("NYK_5_KIN")) + CDec(mRow_Main.Item("NYK_6_KIN")) +
                   CDec(mRow_Main.Item("NYK_7_KIN")) + CDec(mRow_Main.Item("NYK_8_KIN")) +
                   CDec(mRow_Main.Item("NYK_9_KIN")) + CDec(mRow_Main.Item("NYK_10_KIN"))
 
 
-        Me.Fields("NYK_SUM_KAI").Value = Format(gl_EOS, "###,##0")           '入金計客数
-        Me.Fields("NYK_SUM_KIN").Value = Format(gl_EOS1, "###,###,##0")     '入金計金額
+        Me.Fields("NYK_SUM_KAI").Value = Format(decSUM_KAI, "###,##0")           '入金計客数
+        Me.Fields("NYK_SUM_KIN").Value = Format(decSUM_KIN, "###,###,##0")     '入金計金額
 
         Me.Fields("SYK_1_KAI").Value =
         Format(mRow_Main.Item("SYK_1_KAI"), "###,##0")        '出金１客数  
@@ -585,25 +585,26 @@ Partial Public Class RptH2162MTF_Out
         Me.Fields("SYK_10_KIN").Value =
         Format(mRow_Main.Item("SYK_10_KIN"), "###,###,##0")  '出金１０金額   
 
-        ' Withdrawal totals use gl_EOS2 and gl_EOS3 instead of reusing gl_EOS and gl_EOS1. This
-        ' keeps the deposit totals available when the cash total is built further down.
-        gl_EOS2 = 0     '出金計客数
-        gl_EOS3 = 0    '出金計金額  
+        ' Withdrawal totals use decSYK_SUM_KAI and decSYK_SUM_KIN instead of reusing decSUM_KAI and
+        ' decSUM_KIN. This keeps the deposit totals available when the cash total is built further
+        ' down.
+        decSYK_SUM_KAI = 0     '出金計客数
+        decSYK_SUM_KIN = 0    '出金計金額  
 
-        gl_EOS2 = CDec(mRow_Main.Item("SYK_1_KAI")) + CDec(mRow_Main.Item("SYK_2_KAI")) +
+        decSYK_SUM_KAI = CDec(mRow_Main.Item("SYK_1_KAI")) + CDec(mRow_Main.Item("SYK_2_KAI")) +
                  CDec(mRow_Main.Item("SYK_3_KAI")) + CDec(mRow_Main.Item("SYK_4_KAI")) +
                  CDec(mRow_Main.Item("SYK_5_KAI")) + CDec(mRow_Main.Item("SYK_6_KAI")) +
                  CDec(mRow_Main.Item("SYK_7_KAI")) + CDec(mRow_Main.Item("SYK_8_KAI")) +
                  CDec(mRow_Main.Item("SYK_9_KAI")) + CDec(mRow_Main.Item("SYK_10_KAI"))
 
-        gl_EOS3 = CDec(mRow_Main.Item("SYK_1_KIN")) + CDec(mRow_Main.Item("SYK_2_KIN")) +
+        decSYK_SUM_KIN = CDec(mRow_Main.Item("SYK_1_KIN")) + CDec(mRow_Main.Item("SYK_2_KIN")) +
                   CDec(mRow_Main.Item("SYK_3_KIN")) + CDec(mRow_Main.Item("SYK_4_KIN")) +
                   CDec(mRow_Main.Item("SYK_5_KIN")) + CDec(mRow_Main.Item("SYK_6_KIN")) +
                   CDec(mRow_Main.Item("SYK_7_KIN")) + CDec(mRow_Main.Item("SYK_8_KIN")) +
                   CDec(mRow_Main.Item("SYK_9_KIN")) + CDec(mRow_Main.Item("SYK_10_KIN"))
 
-        Me.Fields("SYK_SUM_KAI").Value = Format(gl_EOS2, "###,##0")              '出金計客数
-        Me.Fields("SYK_SUM_KIN").Value = Format(gl_EOS3, "###,###,##0")         '出金計金額
+        Me.Fields("SYK_SUM_KAI").Value = Format(decSYK_SUM_KAI, "###,##0")              '出金計客数
+        Me.Fields("SYK_SUM_KIN").Value = Format(decSYK_SUM_KIN, "###,###,##0")         '出金計金額
 
         Me.Fields("VAT_T_TAXABLE_URI").Value =
         Format(mRow_Main.Item("VAT_T_TAXABLE_URI"), "###,###,##0")
@@ -862,8 +863,8 @@ Partial Public Class RptH2162MTF_Out
 
         End If
 
-        ' The deposit and withdrawal totals come from gl_EOS1 and gl_EOS3, which at this point
-        ' still hold the NYK_1..10_KIN and SYK_1..10_KIN sums. Reassigning gl_EOS1 between those
+        ' The deposit and withdrawal totals come from decSUM_KIN and decSYK_SUM_KIN, which at this point
+        ' still hold the NYK_1..10_KIN and SYK_1..10_KIN sums. Reassigning decSUM_KIN between those
         ' blocks and here would change the cash total. Both sums are added as stored, so a
         ' withdrawal lowers the total only through its sign in the data. Example: 50,000 ZAI_J_KIN
         ' + 120,000 TEN_1_KIN + 10,000 ZAI_30_KIN + 0 MAEUKE_KIN + 5,000 deposits + 3,000
@@ -873,7 +874,7 @@ Partial Public Class RptH2162MTF_Out
                     CDec(mRow_Main.Item("TEN_1_KIN")) +
                     CDec(mRow_Main.Item("ZAI_30_KIN")) +
                     CDec(mRow_Main.Item("MAEUKE_KIN")) +
-                    gl_EOS1 + gl_EOS3, "###,###,##0")    '③現金計
+                    decSUM_KIN + decSYK_SUM_KIN, "###,###,##0")    '③現金計
 
         '入金その他
         For Each row As DataRow In gdtbZone.AsEnumerable()
