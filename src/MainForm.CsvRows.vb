@@ -9,8 +9,6 @@ Partial Public Class MainForm
     ''' <returns>True: 成功, False: 失敗</returns>
     Private Function fncCSV_Write_Item() As Boolean
 
-        Dim intCount As Integer
-
         ' intRowNo counts processed rows and drives the progress position.
         Dim intRowNo As Integer
         Dim decNyukinSum As Decimal
@@ -20,7 +18,6 @@ Partial Public Class MainForm
         Dim decVAT_URI_SUM As Decimal
 
         '初期設定
-        intCount = gdtbMain.Columns.Count
         intRowNo = 0
         decNyukinSum = 0.0
         decSyukkinSum = 0.0
@@ -298,7 +295,6 @@ Partial Public Class MainForm
             strWk = strWk & dataRow("VAT_N_TAXABLE_URIS").ToString & ","
 
             '---消費税   合計(課税売上 + 非課税売上)★
-            decVAT_URI_SUM = 0
             ' decVAT_URI_SUM holds taxable plus non-taxable sales. It is
             ' reused below as the numerator of both per-customer averages.
             decVAT_URI_SUM = CDec(dataRow("VAT_T_TAXABLE_URI")) + CDec(dataRow("VAT_N_TAXABLE_URI"))

@@ -14,7 +14,6 @@ Partial Public Class MainForm
 
         Dim strWk As String
         Dim drwZone As DataRow
-        Dim i As Integer
 
         strWk = "店舗,店舗名称,ﾚｼﾞ番号,ﾚｼﾞ名称,"
         strWk = strWk & "純売上＿総売上＿回数,純売上＿総売上＿金額,純売上＿返品＿回数,純売上＿返品＿金額,"

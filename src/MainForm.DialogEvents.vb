@@ -378,13 +378,8 @@ Partial Public Class MainForm
         'csv書出し処理 実行
         gobjCommDB.pfcCSV_Write_Main()
 
-        ''戻り値
-        Dim strFilename As String = gobjCommDB.mstrCSV_Write_File_Name
-        ''戻り値
-        Dim intStatus As Integer = gobjCommDB.mintCSV_Write_Status
-
         ' Status 0 is success, 1 cancel, 2 error; any other value gets the generic message 20.
-        Select Case intStatus
+        Select Case gobjCommDB.mintCSV_Write_Status
             Case Is = 0     '正常終了
 
                 '抽出開始内容を出力する。

@@ -260,9 +260,7 @@ Partial Public Class MainForm
     Private Function fncGetPoint_LOSE() As Boolean
 
         Dim strSQL As String = ""
-        Dim fncRtn As Boolean = False
-
-        fncRtn = True
+        Dim fncRtn As Boolean = True
         'ロス消費ポイント
         strSQL = "   SELECT " & vbCrLf
         ' GTENPO 9999, GREGNO 999 and TYPE 600 mark this as one company-wide points row rather
@@ -297,9 +295,7 @@ Partial Public Class MainForm
     Private Function fncGetPoint_VALID() As Boolean
 
         Dim strSQL As String = ""
-        Dim fncRtn As Boolean = False
-
-        fncRtn = True
+        Dim fncRtn As Boolean = True
 
         strSQL = strSQL & " SELECT  "
         strSQL = strSQL & "           9999   AS GTENPO " & vbCrLf
@@ -575,8 +571,6 @@ Partial Public Class MainForm
             End Select
         End With
 
-        e = 0
-
     End Sub
 
     Private Function fnc実行条件チェック() As Boolean
@@ -636,7 +630,6 @@ Partial Public Class MainForm
 
         Call gobjCommDB.pfcCSV_Write_Main()
 
-        Dim strFilePath As String = gobjCommDB.mstrCSV_Write_File_Name
         Dim messageType As Integer = gobjCommDB.mintCSV_Write_Status
 
         ' Status 0 shows message 29, 1 shows 21, 2 shows 23 and any other value shows 20. The

@@ -206,7 +206,6 @@ Partial Public Class MainForm
     Private Sub subGetSnameNM()
         'クラス作成
         Dim aryKey(1) As DataColumn
-        Dim strNm As String = ""
 
         ' MAIN and SUB together form the primary key that Rows.Find in fnc名称取得 needs. Calling
         ' this twice on the same table fails because the columns already exist.

@@ -18,7 +18,6 @@ Partial Public Class MainForm
         Dim wCol1 As DataColumn
         Dim wCol2 As DataColumn
         Dim wKey(1) As DataColumn
-        Dim wkey7 As DataColumn
 
         ' Clear drops rows only; columns and the primary key stay. A second run on the same table
         ' therefore throws DuplicateNameException at the TENPO Add. Clearing first also leaves no
@@ -116,19 +115,19 @@ Partial Public Class MainForm
         gdtbMain.Columns.Add("MEN_KIN_TENX", System.Type.GetType("System.Decimal"))
         gdtbMain.Columns("MEN_KIN_TENX").DefaultValue = 0
         '外貨返品
-        wkey7 = gdtbMain.Columns.Add("BOUT_9999_K", System.Type.GetType("System.Decimal"))
+        gdtbMain.Columns.Add("BOUT_9999_K", System.Type.GetType("System.Decimal"))
         gdtbMain.Columns("BOUT_9999_K").DefaultValue = 0
-        wkey7 = gdtbMain.Columns.Add("BOUT_9999_A", System.Type.GetType("System.Decimal"))
+        gdtbMain.Columns.Add("BOUT_9999_A", System.Type.GetType("System.Decimal"))
         gdtbMain.Columns("BOUT_9999_A").DefaultValue = 0
         '会員券（出金）
-        wkey7 = gdtbMain.Columns.Add("BOUT_9009_K", System.Type.GetType("System.Decimal"))
+        gdtbMain.Columns.Add("BOUT_9009_K", System.Type.GetType("System.Decimal"))
         gdtbMain.Columns("BOUT_9009_K").DefaultValue = 0
-        wkey7 = gdtbMain.Columns.Add("BOUT_9009_A", System.Type.GetType("System.Decimal"))
+        gdtbMain.Columns.Add("BOUT_9009_A", System.Type.GetType("System.Decimal"))
         gdtbMain.Columns("BOUT_9009_A").DefaultValue = 0
         '図書券（出金）
-        wkey7 = gdtbMain.Columns.Add("BOUT_9100_K", System.Type.GetType("System.Decimal"))
+        gdtbMain.Columns.Add("BOUT_9100_K", System.Type.GetType("System.Decimal"))
         gdtbMain.Columns("BOUT_9100_K").DefaultValue = 0
-        wkey7 = gdtbMain.Columns.Add("BOUT_9100_A", System.Type.GetType("System.Decimal"))
+        gdtbMain.Columns.Add("BOUT_9100_A", System.Type.GetType("System.Decimal"))
         gdtbMain.Columns("BOUT_9100_A").DefaultValue = 0
         '株主優待
         gdtbMain.Columns.Add("BOUT_9108_K", System.Type.GetType("System.Decimal"))

@@ -8,13 +8,6 @@ Partial Public Class RptH2162MTF_Out
 
     '2019/09/02 ADD 標準版修正（伝票区分5追加） -------------------- START -----------
     Private Sub RptH2162MTF_Out_FetchData(ByVal sender As Object, ByVal eArgs As FetchEventArgs) Handles Me.FetchData
-        Dim Col_Start As Integer
-        Dim intRow As Integer
-
-        Col_Start = gdtbMain.Columns.Count
-
-        intRow = 0
-
         ' Called once per detail record. mintI indexes gdtbMain rows 0 to mintDetailMax - 1, and
         ' once it passes the last index EOF ends the report. With mintDetailMax at 0 the first
         ' call prints no detail.
@@ -165,9 +158,7 @@ Partial Public Class RptH2162MTF_Out
                     .mintTENPO = mRow_Main.Item("TENPO")
                     .mintCD = mRow_Main.Item("REGNO")
 
-                    Dim blnExist As Boolean = gobjRegmf.fncレジ集配信_get()
-
-                    If blnExist = True Then
+                    If gobjRegmf.fncレジ集配信_get() = True Then
                         Me.Fields("H_REGNO_NM").Value = .mstrNM
                     Else
                         ' Same message-87 fallback for register names. The field is not assigned
