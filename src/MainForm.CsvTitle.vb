@@ -140,7 +140,7 @@ Partial Public Class MainForm
 
         '売上資料
         'データセット名＝売上１
-        With gudt帳票ヘッダー項目Data(4)
+        With gudt帳票ヘッダー項目Data(C_ヘッダー4)
             ' Data set 4 combines heading 5 with headings 7, 8, 9, 10 and 12. Heading 11 is used
             ' only with heading 6 below.
             strWk = strWk & .mstrHeaderNm5 & "_" & .mstrHeaderNm7 & ","
@@ -195,7 +195,7 @@ Partial Public Class MainForm
 
             ' The inner With switches to data set 2 for the tax-free and non-sales headings.
             ' Nothing after its End With reads data set 4 again.
-            With gudt帳票ヘッダー項目Data(2)
+            With gudt帳票ヘッダー項目Data(C_ヘッダー2)
                 'データセット名＝２
                 '20120710 add start
                 If gintTaxFree = 1 Then

@@ -227,7 +227,7 @@ Partial Public Class MainForm
         ' Unless the store setting is 99999, item 1 has its ToTxtFlag cleared, and the year-month
         ' From text is selected so typing replaces it.
         If gintIni処理店舗 <> 99999 Then
-            gFrmプリント範囲.gudt項目Data(1).mintToTxtFlag = 0
+            gFrmプリント範囲.gudt項目Data(C_店舗).mintToTxtFlag = 0
             gFrmプリント範囲.txt年月From.SelectAll()                '値選択
         End If
 

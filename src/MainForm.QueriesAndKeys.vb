@@ -130,7 +130,7 @@ Partial Public Class MainForm
 
 
         '店舗-------------------------------------------------------------
-        If gudt項目Data(1).mintFlag = 1 Then
+        If gudt項目Data(C_店舗).mintFlag = 1 Then
 
             ' 99999 means no fixed store, so the range typed on the form is used. Any other value
             ' pins both bounds to that store and ignores the form.
@@ -174,7 +174,7 @@ Partial Public Class MainForm
 
 
         'レジ-------------------------------------------------------------
-        If gudt項目Data(15).mintFlag = 1 Then
+        If gudt項目Data(C_レジ).mintFlag = 1 Then
             ' The till range is applied only when item 15 is enabled. From 0 with To 9999 means
             ' all tills.
             glngSearchFromRegno = CLng(gFrmプリント範囲.txtレジFrom.Text)
@@ -454,20 +454,20 @@ Partial Public Class MainForm
             ' 7 saves a PDF and 8 writes a CSV. gintPrintType 1, 2 or 3 tells the print form which
             ' mode to use.
             Select Case e
-                Case 17
+                Case C_F設定
                     frmSetting = New FrmH2162MTF_設定
                     Call frmSetting.ShowDialog()
                     frmSetting = Nothing
 
                     Call .CntFP.cntsubFP_Disp(1)
 
-                Case 1
+                Case C_F終了
                     glngIni担当者 = .glngIni担当者
 
                     .Close()
                     Me.Close()
 
-                Case 5
+                Case C_F印刷
 
                     If (fnc実行条件チェック() = True) Then
 
@@ -485,7 +485,7 @@ Partial Public Class MainForm
                         End If
                     End If
 
-                Case 6
+                Case C_F即印刷
 
                     If (fnc実行条件チェック() = True) Then
 
@@ -517,7 +517,7 @@ Partial Public Class MainForm
                         End If
                     End If
 
-                Case 7
+                Case C_FＰＤＦ
 
                     If (fnc実行条件チェック() = True) Then
 
@@ -550,7 +550,7 @@ Partial Public Class MainForm
                         End If
                     End If
 
-                Case 8
+                Case C_FＣＳＶ
 
                     If (fnc実行条件チェック() = True) Then
 

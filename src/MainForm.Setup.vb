@@ -145,7 +145,7 @@ Partial Public Class MainForm
             If gintIni処理店舗 <> 99999 Then
                 ' Any value other than 99999 in gintIni処理店舗 clears the third option of
                 ' checkbox group 1 before the dialog opens.
-                .gudtチェックボックス項目Data(1).mblnchkNm3_Chk = False
+                .gudtチェックボックス項目Data(C_チェック1).mblnchkNm3_Chk = False
             End If
             '**********************************************************
             subCommand_処理()
@@ -169,33 +169,33 @@ Partial Public Class MainForm
         With gFrmプリント範囲
             ' Defaults apply only when no option of radio group 2 is checked yet and its flag
             ' is 1, so a choice already loaded from the definition file is kept.
-            If .gudtラジオボックス項目Data(2).mblnchkNm1_Chk = False And .gudtラジオボックス項目Data(2).mblnchkNm2_Chk = False And .gudtラジオボックス項目Data(2).mblnchkNm3_Chk = False And .gudtラジオボックス項目Data(2).mblnchkNm4_Chk = False And .gudtラジオボックス項目Data(2).mblnchkNm5_Chk = False And .gudtラジオボックス項目Data(2).mblnchkNm6_Chk = False And .gudtラジオボックス項目Data(2).mblnchkNm7_Chk = False And .gudtラジオボックス項目Data(2).mblnchkNm8_Chk = False Then
-                If .gudtラジオボックス項目Data(2).mintFlag = 1 Then
+            If .gudtラジオボックス項目Data(C_ラジオ2).mblnchkNm1_Chk = False And .gudtラジオボックス項目Data(C_ラジオ2).mblnchkNm2_Chk = False And .gudtラジオボックス項目Data(C_ラジオ2).mblnchkNm3_Chk = False And .gudtラジオボックス項目Data(C_ラジオ2).mblnchkNm4_Chk = False And .gudtラジオボックス項目Data(C_ラジオ2).mblnchkNm5_Chk = False And .gudtラジオボックス項目Data(C_ラジオ2).mblnchkNm6_Chk = False And .gudtラジオボックス項目Data(C_ラジオ2).mblnchkNm7_Chk = False And .gudtラジオボックス項目Data(C_ラジオ2).mblnchkNm8_Chk = False Then
+                If .gudtラジオボックス項目Data(C_ラジオ2).mintFlag = 1 Then
                     ' An empty, non-numeric, zero or out-of-range command value all select
                     ' option 6, and options 7 and 8 are never chosen here. CInt rounds half to
                     ' even, so "2.5" selects option 2 and "3.5" selects option 4.
                     If PG_Flag = vbNullString Then
-                        .gudtラジオボックス項目Data(2).mblnchkNm6_Chk = True
+                        .gudtラジオボックス項目Data(C_ラジオ2).mblnchkNm6_Chk = True
                     ElseIf IsNumeric(PG_Flag) = False Then
-                        .gudtラジオボックス項目Data(2).mblnchkNm6_Chk = True
+                        .gudtラジオボックス項目Data(C_ラジオ2).mblnchkNm6_Chk = True
                     ElseIf CInt(PG_Flag) = 0 Then
-                        .gudtラジオボックス項目Data(2).mblnchkNm6_Chk = True
+                        .gudtラジオボックス項目Data(C_ラジオ2).mblnchkNm6_Chk = True
                     Else
                         Select Case CInt(PG_Flag)
                             Case 1
-                                .gudtラジオボックス項目Data(2).mblnchkNm1_Chk = True
+                                .gudtラジオボックス項目Data(C_ラジオ2).mblnchkNm1_Chk = True
                             Case 2
-                                .gudtラジオボックス項目Data(2).mblnchkNm2_Chk = True
+                                .gudtラジオボックス項目Data(C_ラジオ2).mblnchkNm2_Chk = True
                             Case 3
-                                .gudtラジオボックス項目Data(2).mblnchkNm3_Chk = True
+                                .gudtラジオボックス項目Data(C_ラジオ2).mblnchkNm3_Chk = True
                             Case 4
-                                .gudtラジオボックス項目Data(2).mblnchkNm4_Chk = True
+                                .gudtラジオボックス項目Data(C_ラジオ2).mblnchkNm4_Chk = True
                             Case 5
-                                .gudtラジオボックス項目Data(2).mblnchkNm5_Chk = True
+                                .gudtラジオボックス項目Data(C_ラジオ2).mblnchkNm5_Chk = True
                             Case 6
-                                .gudtラジオボックス項目Data(2).mblnchkNm6_Chk = True
+                                .gudtラジオボックス項目Data(C_ラジオ2).mblnchkNm6_Chk = True
                             Case Else
-                                .gudtラジオボックス項目Data(2).mblnchkNm6_Chk = True
+                                .gudtラジオボックス項目Data(C_ラジオ2).mblnchkNm6_Chk = True
                         End Select
                     End If
                 End If
@@ -390,75 +390,75 @@ Partial Public Class MainForm
         Call sub各項目定義変換処理(strColData, 0)
 
         strColData = Split(mXml画面定義.Xml店舗, ",")                           '店舗
-        Call sub各項目定義変換処理(strColData, 1)
+        Call sub各項目定義変換処理(strColData, C_店舗)
 
         strColData = Split(mXml画面定義.Xml年月, ",")                             '売上計上年月
-        Call sub各項目定義変換処理(strColData, 2)
+        Call sub各項目定義変換処理(strColData, C_年月)
 
         strColData = Split(mXml画面定義.Xml日付, ",")                           '売上計上日付
-        Call sub各項目定義変換処理(strColData, 3)
+        Call sub各項目定義変換処理(strColData, C_日付)
 
         strColData = Split(mXml画面定義.Xml大分類, ",")                     '大分類
-        Call sub各項目定義変換処理(strColData, 4)
+        Call sub各項目定義変換処理(strColData, C_大分)
 
         strColData = Split(mXml画面定義.Xml分類, ",")                             '分類
-        Call sub各項目定義変換処理(strColData, 5)
+        Call sub各項目定義変換処理(strColData, C_分類)
 
         strColData = Split(mXml画面定義.Xml部門, ",")                             '部門番号
-        Call sub各項目定義変換処理(strColData, 6)
+        Call sub各項目定義変換処理(strColData, C_部門)
 
         strColData = Split(mXml画面定義.Xml仕入先, ",")                   '仕入先
-        Call sub各項目定義変換処理(strColData, 7)
+        Call sub各項目定義変換処理(strColData, C_仕入先)
 
         strColData = Split(mXml画面定義.Xmlメーカー, ",")                  'メーカー
-        Call sub各項目定義変換処理(strColData, 8)
+        Call sub各項目定義変換処理(strColData, C_メーカー)
 
         strColData = Split(mXml画面定義.Xml商品, ",")                           '商品
-        Call sub各項目定義変換処理(strColData, 9)
+        Call sub各項目定義変換処理(strColData, C_商品)
 
         strColData = Split(mXml画面定義.Xml得意先, ",")                         '得意先
-        Call sub各項目定義変換処理(strColData, 10)
+        Call sub各項目定義変換処理(strColData, C_得意先)
 
         strColData = Split(mXml画面定義.Xml担当者, ",")                         '担当者
-        Call sub各項目定義変換処理(strColData, 11)
+        Call sub各項目定義変換処理(strColData, C_担当者)
 
         strColData = Split(mXml画面定義.Xmlクラス, ",")                         'クラス
-        Call sub各項目定義変換処理(strColData, 12)
+        Call sub各項目定義変換処理(strColData, C_クラス)
 
         strColData = Split(mXml画面定義.Xml委託, ",")                           '委託
-        Call sub各項目定義変換処理(strColData, 13)
+        Call sub各項目定義変換処理(strColData, C_委託)
 
         strColData = Split(mXml画面定義.Xmlレポート, ",")                       'レポート
-        Call sub各項目定義変換処理(strColData, 14)
+        Call sub各項目定義変換処理(strColData, C_レポート)
 
         strColData = Split(mXml画面定義.Xmlレジ, ",")                           'レジ
-        Call sub各項目定義変換処理(strColData, 15)
+        Call sub各項目定義変換処理(strColData, C_レジ)
 
         strColData = Split(mXml画面定義.Xmlチェック1, ",")                       'チェック
-        Call subチェックボックス定義変換処理(strColData, 1)
+        Call subチェックボックス定義変換処理(strColData, C_チェック1)
 
 
         strColData = Split(mXml画面定義.Xmlチェック2, ",")                       'チェック
-        Call subチェックボックス定義変換処理(strColData, 2)
+        Call subチェックボックス定義変換処理(strColData, C_チェック2)
 
 
         strColData = Split(mXml画面定義.Xmlラジオ1, ",")                     'ラジオボタン
-        Call subラジオボックス定義変換処理(strColData, 1)
+        Call subラジオボックス定義変換処理(strColData, C_ラジオ1)
 
         strColData = Split(mXml画面定義.Xmlラジオ2, ",")                     'ラジオボタン
-        Call subラジオボックス定義変換処理(strColData, 2)
+        Call subラジオボックス定義変換処理(strColData, C_ラジオ2)
 
         strColData = Split(mXml画面定義.Xml帳票ヘッダーA, ",")                   '帳票ヘッダー
-        Call sub帳票ヘッダー項目定義変換処理(strColData, 1)
+        Call sub帳票ヘッダー項目定義変換処理(strColData, C_ヘッダー1)
 
         strColData = Split(mXml画面定義.Xml帳票ヘッダーB, ",")                   '帳票ヘッダー
-        Call sub帳票ヘッダー項目定義変換処理(strColData, 2)
+        Call sub帳票ヘッダー項目定義変換処理(strColData, C_ヘッダー2)
 
         strColData = Split(mXml画面定義.Xml帳票ヘッダーC, ",")                   '帳票ヘッダー
-        Call sub帳票ヘッダー項目定義変換処理(strColData, 3)
+        Call sub帳票ヘッダー項目定義変換処理(strColData, C_ヘッダー3)
 
         strColData = Split(mXml画面定義.Xml帳票ヘッダーD, ",")                   '帳票ヘッダー
-        Call sub帳票ヘッダー項目定義変換処理(strColData, 4)
+        Call sub帳票ヘッダー項目定義変換処理(strColData, C_ヘッダー4)
 
         gstrPrinterNm = mXml画面定義.Xmlプリンター
 

@@ -56,7 +56,7 @@ Partial Public Class RptH2162MTF_Out
     ''' captions fall back to fixed defaults where a default is given.
     ''' </summary>
     Private Sub subヘッダー項目設定処理()
-        With gudt帳票ヘッダー項目Data(1) ''取引基本
+        With gudt帳票ヘッダー項目Data(C_ヘッダー1) ''取引基本
             lblH1.Text = .mstrHeaderNm1 ''ヘッダー１
             lblH2.Text = .mstrHeaderNm2 ''ヘッダー２
             lblH3.Text = .mstrHeaderNm3 ''ヘッダー３
@@ -89,7 +89,7 @@ Partial Public Class RptH2162MTF_Out
             lblH30.Text = .mstrHeaderNm30 ''ヘッダー３０
         End With
 
-        With gudt帳票ヘッダー項目Data(2) ''取引合計
+        With gudt帳票ヘッダー項目Data(C_ヘッダー2) ''取引合計
             lblH31.Text = .mstrHeaderNm1 ''ヘッダー１
             lblH32.Text = .mstrHeaderNm2 ''ヘッダー２
             lblH33.Text = .mstrHeaderNm3 ''ヘッダー３
@@ -140,7 +140,7 @@ Partial Public Class RptH2162MTF_Out
             lblH51.Text = .mstrHeaderNm21 ''ヘッダー２１
         End With
 
-        With gudt帳票ヘッダー項目Data(2)
+        With gudt帳票ヘッダー項目Data(C_ヘッダー2)
             ' Trim before the test, so a blank or space-only caption gets the default.
             If Trim(.mstrHeaderNm22) = Nothing Then
                 lblMenzei.Text = "───　免 税  項 目　───"
@@ -192,7 +192,7 @@ Partial Public Class RptH2162MTF_Out
             lblMen_kin_TenderX.Text = lblMen_kin.Text
         End With
 
-        With gudt帳票ヘッダー項目Data(2) ''取引合計
+        With gudt帳票ヘッダー項目Data(C_ヘッダー2) ''取引合計
             ' When only valid points are printed, their caption goes into the first slot
             ' (lblPopint_Ht1), and lblPopint_Ht2 is not set in that branch. When neither is
             ' printed, both are emptied.
@@ -226,7 +226,7 @@ Partial Public Class RptH2162MTF_Out
             End If
         End With
 
-        With gudt帳票ヘッダー項目Data(4)
+        With gudt帳票ヘッダー項目Data(C_ヘッダー4)
             ' Compared with "" without Trim. Nothing also equals "" here, but a space-only caption
             ' is printed as it is.
             If .mstrHeaderNm1 = "" Then
@@ -269,7 +269,7 @@ Partial Public Class RptH2162MTF_Out
     ''' </summary>
     Private Sub sub検索条件設定処理()
         Dim i As Integer
-        With gFrmプリント範囲.gudt項目Data(1) ''店舗
+        With gFrmプリント範囲.gudt項目Data(C_店舗) ''店舗
             '店舗の場合 
             If .mintFlag = 1 Then
                 If .mintToTxtFlag = 1 Then
@@ -296,7 +296,7 @@ Partial Public Class RptH2162MTF_Out
             End If
         End With
 
-        With gFrmプリント範囲.gudt項目Data(3) ''日付
+        With gFrmプリント範囲.gudt項目Data(C_日付) ''日付
             '日付
             If .mintFlag = 1 Then
                 If .mintToTxtFlag = 1 Then
@@ -318,7 +318,7 @@ Partial Public Class RptH2162MTF_Out
             End If
         End With
 
-        With gFrmプリント範囲.gudt項目Data(15) ''ﾚｼﾞ
+        With gFrmプリント範囲.gudt項目Data(C_レジ) ''ﾚｼﾞ
             If .mintFlag = 1 Then
                 If .mintToTxtFlag = 1 Then
                     lbl3Kara.Visible = True
