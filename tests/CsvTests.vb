@@ -1,4 +1,4 @@
-''' <summary>F8 (job 5), the period options (job 9), the aggregation branches and the checks (job 8).</summary>
+''' <summary>F8, the period options, the aggregation branches and the checks.</summary>
 Public Class CsvTests
     Public Sub New()
         Harness.Fresh()

@@ -1,6 +1,6 @@
 Imports GrapeCity.ActiveReports.Document
 
-''' <summary>F5 preview, F6 print, F7 PDF (jobs 2–4) and the report's own rules.</summary>
+''' <summary>F5 preview, F6 print, F7 PDF and the report's own rules.</summary>
 Public Class ReportTests
     Public Sub New()
         Harness.Fresh()

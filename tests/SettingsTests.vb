@@ -1,4 +1,4 @@
-''' <summary>F17 設定 (job 6): the printer chosen is shown, stored in the definition file and read back at the next start.</summary>
+''' <summary>F17 設定: the printer chosen is shown, stored in the definition file and read back at the next start.</summary>
 Public Class SettingsTests
     Public Sub New()
         Harness.Fresh()

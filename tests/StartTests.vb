@@ -1,7 +1,7 @@
 Imports System.Reflection
 Imports Frmプリント範囲
 
-''' <summary>The start (job 1), F1 (job 7), F13 and F3 in the dialog, and the rules the start rests on.</summary>
+''' <summary>The start, F1, F13 and F3 in the dialog, and the rules the start rests on.</summary>
 Public Class StartTests
     Public Sub New()
         Harness.Fresh()
