@@ -340,11 +340,11 @@ Partial Public Class RptH2162MTF_Out
         End With
 
         ' Only entry 2 (the period unit) prints anything. Entry 1 is matched but has no effect.
-        For i = 1 To 2
+        For i = C_ラジオ1 To C_ラジオ2
             With gudtラジオボックス項目Data(i)
                 Select Case i
-                    Case 1
-                    Case 2
+                    Case C_ラジオ1
+                    Case C_ラジオ2
                         If .mintFlag = 1 Then
                             lbl12.Visible = True
                             ' mstrchkNm1 to 6 follow gintRbnFlag2 values 1 to 6. Any other value
