@@ -6,7 +6,7 @@ Imports GrapeCity.ActiveReports.Document   'レポートドキュメント
 Imports GrapeCity.ActiveReports.Export.Pdf.Section
 Imports Oracle.DataAccess.Client    'Oracle BD接続時に必要
 
-Imports System.io   'File Stream Writer 使用時に必要
+Imports System.IO   'File Stream Writer 使用時に必要
 Imports System.Text   'File Stream Writer 使用時に必要
 Imports GrapeCity.ActiveReports.Export.Pdf
 Imports GrapeCity.ActiveReports.Rendering.Printing
